@@ -572,8 +572,8 @@ btnF3_Click_Err:
                                 ' with its 8/108 share in bucket 8. Otherwise it goes to bucket 4
                                 ' with a sngTax share in bucket 7. For example, 10800 * 8 / 108 =
                                 ' 800, then rounded as above.
-                                If Left(gudtUriDen.strTeki, 2) = "税込" Then
-                                    If Right(gudtUriDen.strTeki, 1) = "*" Then
+                                If Microsoft.VisualBasic.Left(gudtUriDen.strTeki, 2) = "税込" Then
+                                    If Microsoft.VisualBasic.Right(gudtUriDen.strTeki, 1) = "*" Then
                                         gdblTmp(5) = gdblTmp(5) + dblTemp
                                         If dblTemp < 0 Then
                                             gdblTmp(8) = gdblTmp(8) + Fix(dblTemp * 8 / 108 - gudtSettei.srtHasu / 10 - 0.009)
@@ -592,9 +592,9 @@ btnF3_Click_Err:
                                 End If
                                 ' Tax lines add to the tax total in bucket 9 and also to bucket 8
                                 ' or bucket 7 by rate.
-                                If Left(gudtUriDen.strTeki, 3) = "消費税" Then
+                                If Microsoft.VisualBasic.Left(gudtUriDen.strTeki, 3) = "消費税" Then
                                     gdblTmp(9) = gdblTmp(9) + dblTemp
-                                    If Left(gudtUriDen.strTeki, 5) = "消費税8%" Then
+                                    If Microsoft.VisualBasic.Left(gudtUriDen.strTeki, 5) = "消費税8%" Then
                                         gdblTmp(8) = gdblTmp(8) + dblTemp
                                     Else
                                         gdblTmp(7) = gdblTmp(7) + dblTemp
@@ -604,7 +604,7 @@ btnF3_Click_Err:
                                 ' Lines that are neither tax-included nor tax go to bucket 3 when
                                 ' marked with "*" and to bucket 2 otherwise.
                                 If blnFlag = False Then
-                                    If Right(gudtUriDen.strTeki, 1) = "*" Then
+                                    If Microsoft.VisualBasic.Right(gudtUriDen.strTeki, 1) = "*" Then
                                         gdblTmp(3) = gdblTmp(3) + dblTemp
                                     Else
                                         gdblTmp(2) = gdblTmp(2) + dblTemp

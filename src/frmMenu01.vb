@@ -177,6 +177,7 @@ Public Class frmMenu01
     Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
         'リストア
         frmRestore.ShowDialog()          'モーダルで表示
+        lblTytle.Text = Trim(gudtSettei.strNa)
     End Sub
 
     '------------------------------------------

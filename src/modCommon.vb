@@ -394,4 +394,27 @@ Module modCommon
             gstrExcelCol = strCol
         End If
     End Function
+    '  処理:プログラムフォルダ以外のフォルダか確認します(バックアップ・リストア)
+    Public Function gblnBackupFolder(ByVal strFolder As String) As Boolean
+        strFolder = Replace(Trim(strFolder), "/", "\")
+        If Right(strFolder, 1) <> "\" Then strFolder = strFolder & "\"
+        gblnBackupFolder = (strFolder <> "\" And StrComp(strFolder, Replace(gstrMfd, "/", "\"), CompareMethod.Text) <> 0)
+    End Function
+    '  処理:データファイル(設定・マスタ・UriDen.*)を複写し、その個数を返します
+    Public Function gintCopyData(ByVal strFrom As String, ByVal strTo As String) As Integer
+        Dim strFile As String
+        Dim colFiles As New Collection
+        For Each strFile In New String() {"Settei.dat", "UTokui.dat", "Syohin.dat", "NKubun.dat"}
+            If Dir(strFrom & strFile) <> "" Then colFiles.Add(Dir(strFrom & strFile))
+        Next
+        strFile = Dir(strFrom & "UriDen.*")
+        Do While strFile <> ""
+            colFiles.Add(strFile)
+            strFile = Dir()
+        Loop
+        For Each strFile In colFiles
+            FileCopy(strFrom & strFile, strTo & strFile)
+        Next
+        gintCopyData = colFiles.Count
+    End Function
 End Module

@@ -1,0 +1,139 @@
+' Test helpers: drives the program's own forms as a user does. Steps run one per timer tick inside
+' whatever message loop is open, so a step may open a screen with ShowDialog and the next steps act
+' on that screen; a step that returns False is tried again on the next tick.
+Imports System.Reflection
+
+Module UI
+    Private ReadOnly mSteps As New List(Of Func(Of Boolean))
+    Private mError As Exception
+    Private mDeadline As Date
+    Public ReadOnly Messages As New List(Of String)
+
+    Public ReadOnly Property Folder As String
+        Get
+            Return IO.Path.GetDirectoryName(GetType(frmStart01).Assembly.Location) & IO.Path.DirectorySeparatorChar
+        End Get
+    End Property
+
+    ' Clears the data files and starts the program as its application framework does.
+    Public Function Start() As frmMenu01
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            f.Dispose()
+        Next
+        For Each strFile As String In IO.Directory.GetFiles(Folder)
+            Select Case IO.Path.GetExtension(strFile).ToLower()
+                Case ".dll", ".exe", ".config", ".pdb"
+                Case Else
+                    If Not strFile.ToLower().EndsWith("tmp.xlsx") Then IO.File.Delete(strFile)
+            End Select
+        Next
+        For Each strDir As String In IO.Directory.GetDirectories(Folder)
+            IO.Directory.Delete(strDir, True)
+        Next
+        gudtSettei = New gutpSettei
+        gstrBfd = ""
+        gstrCode = ""
+        Messages.Clear()
+        Global.WindowsApplication1.My.MyProject.Forms.frmStart01.Show()
+        Return Global.WindowsApplication1.My.MyProject.Forms.frmMenu01
+    End Function
+
+    Public Sub Run(ByVal ParamArray steps() As Func(Of Boolean))
+        mSteps.Clear()
+        mSteps.AddRange(steps)
+        mError = Nothing
+        mDeadline = Now.AddSeconds(60)
+        Using timer As New Timer With {.Interval = 20}
+            AddHandler timer.Tick, AddressOf Tick
+            timer.Start()
+            Do While mSteps.Count > 0 AndAlso mError Is Nothing
+                Application.DoEvents()
+                Threading.Thread.Sleep(5)
+                If Now > mDeadline Then mError = New TimeoutException(mSteps.Count & " steps left")
+            Loop
+            timer.Stop()
+        End Using
+        CloseDialogs()
+        If mError IsNot Nothing Then Throw New Exception("step failed: " & mError.Message, mError)
+    End Sub
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        If mError IsNot Nothing Then CloseDialogs() : Return
+        If Now > mDeadline Then mError = New TimeoutException(mSteps.Count & " steps left; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & If(f Is Form.ActiveForm, "*", "")))) : Return
+        If mSteps.Count = 0 Then Return
+        Dim stp As Func(Of Boolean) = mSteps(0)
+        mSteps.RemoveAt(0)
+        ' Mono fires no timer again while its Tick runs, so a step that opens a screen leaves a
+        ' new timer to run the steps inside that screen.
+        Dim nested As New Timer With {.Interval = 20}
+        AddHandler nested.Tick, AddressOf Tick
+        nested.Start()
+        Try
+            If Not stp() Then mSteps.Insert(0, stp)
+        Catch ex As Exception
+            mError = ex
+        Finally
+            nested.Dispose()
+        End Try
+    End Sub
+
+    Private Sub CloseDialogs()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.Modal Then f.Close()
+        Next
+    End Sub
+
+    Public Function Act(ByVal action As Action) As Func(Of Boolean)
+        Return Function()
+                   action()
+                   Return True
+               End Function
+    End Function
+
+    Public Function WaitFor(ByVal condition As Func(Of Boolean)) As Func(Of Boolean)
+        Return condition
+    End Function
+
+    ' Keys pressed on the keyboard (xdotool key names such as F3, Return, Escape) once the screen
+    ' is the active window.
+    Public Function Keys(ByVal form As Form, ByVal strKeys As String) As Func(Of Boolean)
+        Return Function() Xdotool(form, "key --delay 30 " & strKeys)
+    End Function
+
+    ' Text typed on the keyboard into the focused box.
+    Public Function Type(ByVal form As Form, ByVal strText As String) As Func(Of Boolean)
+        Return Function() Xdotool(form, "type --delay 30 '" & strText & "'")
+    End Function
+
+    ' Puts the text into a box as typed, then confirms it with Enter.
+    Public Function Enter(ByVal form As Form, ByVal box As Control, ByVal strText As String) As Func(Of Boolean)
+        Return Function()
+                   If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot form Then Return False
+                   If Not box.Focused Then box.Focus() : Return False
+                   box.Text = strText
+                   Return Xdotool(form, "key Return")
+               End Function
+    End Function
+
+    ' The keys reach the program through the X server and are handled once the step returns to
+    ' the screen's message loop.
+    Private Function Xdotool(ByVal form As Form, ByVal strArgs As String) As Boolean
+        If Form.ActiveForm Is Nothing OrElse (form IsNot Nothing AndAlso Form.ActiveForm IsNot form) Then Return False
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", strArgs) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Return True
+    End Function
+
+    ' Answers the message box that is open with the button of that result, keeping its text.
+    Public Function Answer(Optional ByVal result As DialogResult = DialogResult.OK) As Func(Of Boolean)
+        Return Function()
+                   Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                   If box Is Nothing Then Return False
+                   Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                   Dim buttons() As Button = box.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
+                   buttons.First(Function(b) b IsNot Nothing AndAlso b.Text = result.ToString()).PerformClick()
+                   Return True
+               End Function
+    End Function
+End Module

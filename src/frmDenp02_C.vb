@@ -952,7 +952,7 @@ Partial Public Class frmDenp02
         If btnF8.Visible = False Then Exit Sub
         Me.Close()
         Me.Dispose()
-        frmDenp02a.ShowDialog()
+        frmMenu01.BeginInvoke(New MethodInvoker(Sub() frmDenp02a.ShowDialog()))
     End Sub
 
     '

@@ -616,11 +616,11 @@ StopSearch:
     '/********************************************************************************************************/
     Private Sub btnF8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF8.Click
         If btnF8.Visible = False Then Exit Sub
-        ' This form is closed before the new-entry form is shown. ShowDialog returns only when
-        ' that form closes.
+        ' This form is closed first; the new-entry form then opens from the menu, once this
+        ' form's dialog has ended.
         Me.Close()          'このフォームのインスタンス破棄
         Dispose()           'このフォームが使っているコンポーネント破棄
 
-        frmDenp02.ShowDialog()
+        frmMenu01.BeginInvoke(New MethodInvoker(Sub() frmDenp02.ShowDialog()))
     End Sub
 End Class

@@ -70,9 +70,6 @@ Public Class frmMente01
         'フォーム破棄
         Me.Dispose()
 
-        'メニューフォーム表示
-        frmMenu01.ShowDialog()
-
     End Sub
 
     Private Sub mctlInput_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)

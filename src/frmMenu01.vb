@@ -158,9 +158,9 @@ Public Class frmMenu01
     '   メンテナンスボタンがマウスでクリックされた時の処理
     '------------------------------------------
     Private Sub btnMente01_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMente01.Click
-        Me.Dispose()
         'データメンテナンス
         frmMente01.ShowDialog()        'モーダルで表示
+        lblTytle.Text = Trim(gudtSettei.strNa)
 
     End Sub
 

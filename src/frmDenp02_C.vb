@@ -865,8 +865,7 @@ Partial Public Class frmDenp02
     Private Sub btnF3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF3.Click
         If btnF3.Visible = False Then Exit Sub
         If MsgBox("入力編集中の伝票を削除または、取消します。", MsgBoxStyle.OkCancel, "伝票削除") = MsgBoxResult.Ok Then
-            gudtUriDen.intTokui = 0
-            gudtUriDen.intSeikyu = 0
+            Array.Clear(mintTokui, 0, mintTokui.Length)
 
             btnF1_Click(sender, e)
 

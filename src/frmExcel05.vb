@@ -275,7 +275,7 @@ Public Class frmExcel05
         intRow = 4
 
         '処理年の計算
-        intDateF = Val(Microsoft.VisualBasic.Left(Trim(mintDate1), 4))
+        intDateF = Val(Microsoft.VisualBasic.Left(Trim(Math.Max(mintDate1, gintDate6("000101"))), 4))
         intDateT = Val(Microsoft.VisualBasic.Left(Trim(mintDate2), 4))
 
         pbrProg0.Maximum = intDateT - intDateF + 1

@@ -281,7 +281,7 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim intKai As Integer
         ' The first four digits of each date bound the loop. Each value's last three digits pick a
         ' data file, so 2023 opens gDbUriDen & "023".
-        intRed1 = CInt(Val(VB.Left(Trim(mintDate1), 4)))
+        intRed1 = CInt(Val(VB.Left(Trim(Math.Max(mintDate1, gintDate6("000101"))), 4)))
         intRed2 = CInt(Val(VB.Left(Trim(mintDate2), 4)))
         Me.pbrProg0.Maximum = intRed2 - intRed1 + 1
         For intKai = intRed1 To intRed2
@@ -309,9 +309,9 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         FileClose() '（ここまで）
         Me.pbrProg2.Value = Me.pbrProg2.Maximum
 
-        ' intRow starts at the header row 4, so the total row is added only when at least three
+        ' intRow starts at the header row 4, so the total row is added only when at least two
         ' data rows were written.
-        If intRow > 6 Then
+        If intRow > 5 Then
             intRow = intRow + 1
             objSheet.Range("B" & intRow).Value = "入金合計"
             For i = 4 To 15

@@ -88,7 +88,7 @@ Public Class frmMaster03
             ' Val returns 0 for non-numeric text, so such input falls outside 1 to 10 and Enter is
             ' ignored.
             mintRecode = Val(txtCode.Text)
-            If mintRecode < 1 Or mintRecode > 10 Then Exit Sub
+            If mintRecode < 1 Or mintRecode > 10 Then mintRecode = 0 : Exit Sub
             '-- ファイルオープン
             FileOpen(3, gDbNKubun, OpenMode.Random, , , Len(gudtKubun))
 

@@ -13,6 +13,7 @@ Public Class frmNyukin_h
 
         '/* データを編集 grdGrid に表示
         grdGrid.Enabled = False
+        grdGrid.AllowUserToAddRows = False
         grdGrid.RowCount = 10
         grdGrid.ColumnCount = 3
 
@@ -37,7 +38,6 @@ Public Class frmNyukin_h
         Next cntR
         ' With no arguments this closes every file opened with FileOpen.
         FileClose()
-        grdGrid.AllowUserToAddRows = False
         grdGrid.ReadOnly = True
         grdGrid.Enabled = True
 

@@ -83,6 +83,13 @@ Module UI
         Next
     End Sub
 
+    ' The program's own form instances, as the menu opens them (My.Forms).
+    Public ReadOnly Property F As Global.WindowsApplication1.My.MyProject.MyForms
+        Get
+            Return Global.WindowsApplication1.My.MyProject.Forms
+        End Get
+    End Property
+
     Public Function Act(ByVal action As Action) As Func(Of Boolean)
         Return Function()
                    action()
@@ -94,35 +101,55 @@ Module UI
         Return condition
     End Function
 
+    ' Waits until the screen is the active window.
+    Public Function Shown(ByVal frm As Func(Of Form)) As Func(Of Boolean)
+        Return Function() Form.ActiveForm IsNot Nothing AndAlso Form.ActiveForm Is frm()
+    End Function
+
     ' Keys pressed on the keyboard (xdotool key names such as F3, Return, Escape) once the screen
     ' is the active window.
-    Public Function Keys(ByVal form As Form, ByVal strKeys As String) As Func(Of Boolean)
-        Return Function() Xdotool(form, "key --delay 30 " & strKeys)
+    Public Function Keys(ByVal frm As Func(Of Form), ByVal strKeys As String) As Func(Of Boolean)
+        Return Function() Xdotool(frm(), "key --delay 40 " & strKeys)
     End Function
 
     ' Text typed on the keyboard into the focused box.
-    Public Function Type(ByVal form As Form, ByVal strText As String) As Func(Of Boolean)
-        Return Function() Xdotool(form, "type --delay 30 '" & strText & "'")
+    Public Function Type(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
+        Return Function() Focus(box()) AndAlso Xdotool(box().FindForm(), "type --delay 40 '" & strText & "'")
     End Function
 
     ' Puts the text into a box as typed, then confirms it with Enter.
-    Public Function Enter(ByVal form As Form, ByVal box As Control, ByVal strText As String) As Func(Of Boolean)
+    Public Function Enter(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
         Return Function()
-                   If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot form Then Return False
-                   If Not box.Focused Then box.Focus() : Return False
-                   box.Text = strText
-                   Return Xdotool(form, "key Return")
+                   If Not Focus(box()) Then Return False
+                   box().Text = strText
+                   Return Xdotool(box().FindForm(), "key Return")
                End Function
+    End Function
+
+    ' Gives the box the focus, as a click would; True once it has it.
+    Private Function Focus(ByVal box As Control) As Boolean
+        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot box.FindForm() Then Return False
+        If box.Focused Then Return True
+        box.Focus()
+        Return False
     End Function
 
     ' The keys reach the program through the X server and are handled once the step returns to
     ' the screen's message loop.
-    Private Function Xdotool(ByVal form As Form, ByVal strArgs As String) As Boolean
-        If Form.ActiveForm Is Nothing OrElse (form IsNot Nothing AndAlso Form.ActiveForm IsNot form) Then Return False
+    Private Function Xdotool(ByVal frm As Form, ByVal strArgs As String) As Boolean
+        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot frm OrElse XActiveWindow("getactivewindow getwindowname") <> frm.Text Then Return False
         Using p As Process = Process.Start(New ProcessStartInfo("xdotool", strArgs) With {.UseShellExecute = False})
             p.WaitForExit()
         End Using
         Return True
+    End Function
+
+    ' The window that has the keyboard in the X server (xdotool getactivewindow).
+    Public Function XActiveWindow(ByVal strCommand As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", strCommand) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+            XActiveWindow = p.StandardOutput.ReadToEnd().Trim()
+            p.WaitForExit()
+        End Using
     End Function
 
     ' Answers the message box that is open with the button of that result, keeping its text.

@@ -37,6 +37,8 @@ Public Class ToolsTests
         Dim menu As frmMenu01 = Start()
         Run(Act(Sub() menu.btnMente01.PerformClick()),
             Enter(Function() F.frmMente01.txtInput00, "8"),
+            Focused(Function() F.frmMente01.txtInput01),
+            Click(Function() F.frmMente01.txtInput03),
             Enter(Function() F.frmMente01.txtInput03, "鈴木商会"),
             Keys(Function() F.frmMente01, "F1"))
         Assert.That(menu.lblTytle.Text, [Is].EqualTo("鈴木商会"))
@@ -89,6 +91,7 @@ Public Class ToolsTests
     Public Sub J19_ProgramFolderIsRefusedAsBackupFolder()
         Dim menu As frmMenu01 = Start()
         Run(Act(Sub() menu.btnBackUp.PerformClick()),
+            Click(Function() F.frmBackup.txtInput0),
             Enter(Function() F.frmBackup.txtInput0, gstrMfd),
             Answer(),
             WaitFor(Function() Not F.frmBackup.btnF3.Visible),

@@ -112,26 +112,33 @@ Module UI
         Return Function() Xdotool(frm(), "key --delay 40 " & strKeys)
     End Function
 
-    ' Text typed on the keyboard into the focused box.
+    ' Text typed on the keyboard into the box, once it has the focus.
     Public Function Type(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
-        Return Function() Focus(box()) AndAlso Xdotool(box().FindForm(), "type --delay 40 '" & strText & "'")
+        Return Function() box().Focused AndAlso Xdotool(box().FindForm(), "type --delay 40 '" & strText & "'")
     End Function
 
-    ' Puts the text into a box as typed, then confirms it with Enter.
+    ' Once the program has put the focus in the box, puts the text into it as typed and confirms
+    ' it with Enter.
     Public Function Enter(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
         Return Function()
-                   If Not Focus(box()) Then Return False
+                   If Not box().Focused Then Return False
                    box().Text = strText
                    Return Xdotool(box().FindForm(), "key Return")
                End Function
     End Function
 
-    ' Gives the box the focus, as a click would; True once it has it.
-    Private Function Focus(ByVal box As Control) As Boolean
-        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot box.FindForm() Then Return False
-        If box.Focused Then Return True
-        box.Focus()
-        Return False
+    ' Waits until the program has put the focus in the box.
+    Public Function Focused(ByVal box As Func(Of Control)) As Func(Of Boolean)
+        Return Function() box().Focused
+    End Function
+
+    ' Moves the focus into the box, as a click on it does.
+    Public Function Click(ByVal box As Func(Of Control)) As Func(Of Boolean)
+        Return Function()
+                   If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot box().FindForm() Then Return False
+                   If Not box().Focused Then box().Focus()
+                   Return box().Focused
+               End Function
     End Function
 
     ' The keys reach the program through the X server and are handled once the step returns to

@@ -159,6 +159,16 @@ Module UI
         End Using
     End Function
 
+    ' Closes the window with that title once it is open (the Excel stand-in's window), as the user does.
+    Public Function CloseWindow(ByVal strTitle As String) As Func(Of Boolean)
+        Return Function()
+                   Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = strTitle)
+                   If frm Is Nothing Then Return False
+                   frm.Close()
+                   Return True
+               End Function
+    End Function
+
     ' Answers the message box that is open with the button of that result, keeping its text.
     Public Function Answer(Optional ByVal result As DialogResult = DialogResult.OK) As Func(Of Boolean)
         Return Function()

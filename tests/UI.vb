@@ -34,6 +34,7 @@ Module UI
         gstrBfd = ""
         gstrCode = ""
         Messages.Clear()
+        mReadySince.Clear()
         Global.WindowsApplication1.My.MyProject.Forms.frmStart01.Show()
         Return Global.WindowsApplication1.My.MyProject.Forms.frmMenu01
     End Function
@@ -121,7 +122,7 @@ Module UI
     ' it with Enter.
     Public Function Enter(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
         Return Function()
-                   If Not box().Focused Then Return False
+                   If Not box().Focused OrElse Not Ready(box().FindForm()) Then Return False
                    box().Text = strText
                    Return Xdotool(box().FindForm(), "key Return")
                End Function
@@ -144,12 +145,24 @@ Module UI
     ' The keys reach the program through the X server and are handled once the step returns to
     ' the screen's message loop.
     Private Function Xdotool(ByVal frm As Form, ByVal strArgs As String) As Boolean
-        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot frm OrElse XActiveWindow("getactivewindow getwindowname") <> frm.Text Then Return False
+        If Not Ready(frm) Then Return False
         Using p As Process = Process.Start(New ProcessStartInfo("xdotool", strArgs) With {.UseShellExecute = False})
             p.WaitForExit()
         End Using
         Return True
     End Function
+
+    ' The screen is the active window, in the program and in the X server.
+    ' It must have stayed so for a moment, so that the window manager's activation has reached it.
+    Private Function Ready(ByVal frm As Form) As Boolean
+        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot frm OrElse XActiveWindow("getactivewindow getwindowname") <> frm.Text Then
+            mReadySince.Remove(frm)
+            Return False
+        End If
+        If Not mReadySince.ContainsKey(frm) Then mReadySince(frm) = Now
+        Return (Now - mReadySince(frm)).TotalMilliseconds >= 300
+    End Function
+    Private ReadOnly mReadySince As New Dictionary(Of Form, Date)
 
     ' The window that has the keyboard in the X server (xdotool getactivewindow).
     Public Function XActiveWindow(ByVal strCommand As String) As String

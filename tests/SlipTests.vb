@@ -1,0 +1,56 @@
+' J6 sales slips, J7 payments.
+<TestFixture, NonParallelizable>
+Public Class SlipTests
+    Private Shared Sub SaveProduct(ByVal strCode As String, ByVal strName As String, ByVal dblTanka As Double)
+        Dim udt As New gutpSyohin
+        udt.strCode = strCode : udt.strNa = strName : udt.dblUtanka = dblTanka
+        FileOpen(90, Folder & "Syohin.dat", OpenMode.Random, , , Len(udt))
+        FilePut(90, udt, LOF(90) \ Len(udt) + 1)
+        FileClose(90)
+    End Sub
+
+    ' A new slip of two lines (a product, and free text at the reduced rate), then opened again
+    ' through F5's slip list and its quantity changed.
+    <Test>
+    Public Sub J06_SlipNewThenOpenedFromListAndEdited()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveProduct("A01", "りんご", 100)
+        Dim frm As Func(Of frmDenp01) = Function() F.frmDenp01
+        Run(Act(Sub() menu.btnDenp01.PerformClick()),
+            Enter(Function() frm().txtInput1, "241010"),
+            Enter(Function() frm().txtInput2, "0001"),
+            Enter(Function() frm().txtInput3, "0001"),
+            Enter(Function() frm().txtScode0, "A01"),
+            Enter(Function() frm().txtHinmei0, "りんご"),
+            Enter(Function() frm().txtSuryo0, "3"),
+            Enter(Function() frm().txtTanka0, "100.0"),
+            Enter(Function() frm().txtScode1, ""),
+            Enter(Function() frm().txtHinmei1, "みかん*"),
+            Enter(Function() frm().txtSuryo1, "2"),
+            Enter(Function() frm().txtTanka1, "150"),
+            Focused(Function() frm().txtScode2),
+            Keys(frm, "F1"),
+            Focused(Function() frm().txtInput1),
+            Keys(frm, "F5"),
+            Keys(Function() F.frmDenp01a, "F3"),
+            Focused(Function() F.frmDenp01a.grdGrid),
+            Keys(Function() F.frmDenp01a, "Return"),
+            Focused(Function() frm().txtScode0),
+            Click(Function() frm().txtSuryo0),
+            Enter(Function() frm().txtSuryo0, "5"),
+            Focused(Function() frm().txtTanka0),
+            Keys(frm, "F1"),
+            Focused(Function() frm().txtInput0),
+            Keys(frm, "F1"))
+        Dim recs = ReadUriDen()
+        Assert.That(recs.Count, [Is].EqualTo(2))
+        Assert.That(recs.Select(Function(r) r.intSyo & "/" & Trim(r.strTeki) & "/" & r.sngSuryo & "/" & r.dblUtanka & "/" & r.intDenRec & "/" & r.srtGyoNo & "/" & r.intHi1 & "/" & r.intTokui),
+                    [Is].EqualTo({"1/りんご/5/100/1/1/20241010/1", "0/みかん*/2/150/1/99/20241010/1"}))
+        Dim kei As New gutpDenkei
+        FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(kei))
+        FileGet(90, kei, 1)
+        FileClose(90)
+        Assert.That(kei.intTokui & "/" & kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("1/800/0"))
+    End Sub
+End Class

@@ -53,4 +53,67 @@ Public Class SlipTests
         FileClose(90)
         Assert.That(kei.intTokui & "/" & kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("1/800/0"))
     End Sub
+
+    Private Shared Sub SaveKind(ByVal intKind As Integer, ByVal strName As String)
+        Dim udt As New gutpKubun
+        udt.strCode = CStr(intKind) : udt.strNa = strName
+        FileOpen(90, Folder & "NKubun.dat", OpenMode.Random, , , Len(udt))
+        FilePut(90, udt, intKind)
+        FileClose(90)
+    End Sub
+
+    ' A payment entered and saved, then F8 to the payment list, and its amount edited there.
+    <Test>
+    Public Sub J07_PaymentEnteredThenEditedFromList()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveKind(1, "現金")
+        Dim frm As Func(Of frmDenp02) = Function() F.frmDenp02
+        Dim lst As Func(Of frmDenp02a) = Function() F.frmDenp02a
+        Dim edt As Func(Of frmDenp02b) = Function() F.frmDenp02b
+        Run(Act(Sub() menu.btnDenp02.PerformClick()),
+            Enter(Function() frm().txtDate0, "241020"),
+            Enter(Function() frm().txtTokui0, "0001"),
+            Enter(Function() frm().txtKubun0, "1"),
+            Enter(Function() frm().txtTeki0, "現金"),
+            Enter(Function() frm().txtKin0, "5000"),
+            Focused(Function() frm().txtDate1),
+            Keys(frm, "F1"),
+            Focused(Function() frm().txtDate0),
+            Keys(frm, "F8"),
+            Keys(lst, "F3"),
+            Focused(Function() lst().grdGrid),
+            Keys(lst, "Return"),
+            Click(Function() edt().txtInput4),
+            Enter(Function() edt().txtInput4, "6,000"),
+            Focused(Function() edt().txtInput0),
+            Keys(edt, "F1"),
+            Keys(lst, "F1"),
+            Focused(Function() lst().txtInput0),
+            Keys(lst, "F1"))
+        Dim recs = ReadUriDen()
+        Assert.That(recs.Select(Function(r) r.intHi1 & "/" & r.intTokui & "/" & r.intSyo & "/" & Trim(r.strTeki) & "/" & r.dblUtanka),
+                    [Is].EqualTo({"20241020/1/-1/現金/6000"}))
+    End Sub
+
+    ' 伝票削除 (F3) drops the rows being entered: nothing is written.
+    <Test>
+    Public Sub J07_SlipDeleteDiscardsRowsBeingEntered()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveKind(1, "現金")
+        Dim frm As Func(Of frmDenp02) = Function() F.frmDenp02
+        Run(Act(Sub() menu.btnDenp02.PerformClick()),
+            Enter(Function() frm().txtDate0, "241020"),
+            Enter(Function() frm().txtTokui0, "0001"),
+            Enter(Function() frm().txtKubun0, "1"),
+            Enter(Function() frm().txtTeki0, "現金"),
+            Enter(Function() frm().txtKin0, "5000"),
+            Focused(Function() frm().txtDate1),
+            Keys(frm, "F3"),
+            Answer(DialogResult.OK),
+            Focused(Function() frm().txtDate0),
+            Keys(frm, "F1"))
+        Assert.That(ReadUriDen().Count, [Is].EqualTo(0))
+    End Sub
 End Class

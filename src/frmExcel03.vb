@@ -301,7 +301,7 @@ Public Class frmExcel03
         Loop
         FileClose()
         FileOpen(1, gDbTmp001 & "Tmp", OpenMode.Random, , , Len(gudtTemp))
-        FileOpen(4, gDbUriDen & "Nen", OpenMode.Random, , , Len(gudtUriDen))
+        FileOpen(4, gDbUriDen & "NEN", OpenMode.Random, , , Len(gudtUriDen))
         FileOpen(5, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))
         ' Nen and DAT are totalled in two passes into the same temp records.
         If mblnSyuKei001(0) = True Then
@@ -386,7 +386,7 @@ Public Class frmExcel03
         ' assume.
         intRow = 4
         '出力処理
-        FileOpen(1, gDbTmp001 & "TMP", OpenMode.Random, , , Len(gudtTemp))
+        FileOpen(1, gDbTmp001 & "Tmp", OpenMode.Random, , , Len(gudtTemp))
         FileOpen(2, gDbUTokui, OpenMode.Random, , , Len(gudtUTokui))
         If gintSortKensu > 0 Then
             pbrProg3.Maximum = gintSortKensu

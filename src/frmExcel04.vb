@@ -361,10 +361,10 @@ Public Class frmExcel04
         '(1).得意先の開始終了の範囲内の得意先の売上入金取得(対象:tmp001,gudtUriDen)
         FileOpen(1, gDbTmp001 & "Tmp", OpenMode.Random, , , Len(gudtTemp))
         FileOpen(2, gDbTmp002 & "Tmp", OpenMode.Random, , , Len(gudtUriDen))
-        ' Pass 0 reads the "Nen" sales table and pass 1 reads "DAT". Both add into the same tmp001
+        ' Pass 0 reads the "NEN" sales table and pass 1 reads "DAT". Both add into the same tmp001
         ' totals and append to the same tmp002, so gintSortKensu after pass 1 counts entries from
         ' both.
-        FileOpen(4, gDbUriDen & "Nen", OpenMode.Random, , , Len(gudtUriDen))                    '年売上テーブルをオープン[読込]
+        FileOpen(4, gDbUriDen & "NEN", OpenMode.Random, , , Len(gudtUriDen))                    '年売上テーブルをオープン[読込]
         FileOpen(5, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))                    '年入金テーブルをオープン[読込]
         '############################################################################################################################
         If mblnSyuKei001(0) = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed

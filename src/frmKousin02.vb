@@ -192,10 +192,10 @@ Public Class frmKousin02
         FileClose()
         ' Opening for Output empties the file, so no records from an earlier run remain past
         ' intDCnt.
-        FileOpen(2, gDbTmp001 & "TMP", OpenMode.Output)
+        FileOpen(2, gDbTmp001 & "tmp", OpenMode.Output)
         FileClose()
 
-        FileOpen(2, gDbTmp001 & "TMP", OpenMode.Random, , , Len(gudtTemp))
+        FileOpen(2, gDbTmp001 & "tmp", OpenMode.Random, , , Len(gudtTemp))
         ' gdblTmp is zeroed before gDimStruc, so every temp record written below starts from the
         ' same values.
         For intTmpIdx = 0 To gcintStrucTempIndex

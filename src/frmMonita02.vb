@@ -327,7 +327,7 @@ Public Class frmMonita02
 
         ' The first pass reads the Nen file into the work file and the second reads DAT. Both must
         ' finish before the grid is filled.
-        FileOpen(4, gDbUriDen & "Nen", OpenMode.Random, , , Len(gudtUriDen))
+        FileOpen(4, gDbUriDen & "NEN", OpenMode.Random, , , Len(gudtUriDen))
         FileOpen(5, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))
 
         FileOpen(1, gDbTmp001 & "tmp", OpenMode.Random, , , Len(gudtUriDen))
@@ -367,7 +367,7 @@ Public Class frmMonita02
         grdGrid.Item(6, wintRecCnt - 1).Value = ""
         grdGrid.Item(7, wintRecCnt - 1).Value = ""
 
-        FileOpen(1, gDbTmp001 & "TMP", OpenMode.Random, , , Len(gudtUriDen))
+        FileOpen(1, gDbTmp001 & "tmp", OpenMode.Random, , , Len(gudtUriDen))
         FileOpen(2, gDbUTokui, OpenMode.Random, , , Len(gudtUTokui))
         FileOpen(3, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))
 

@@ -43,6 +43,8 @@ Module UI
         mSteps.Clear()
         mSteps.AddRange(steps)
         mError = Nothing
+        RemoveHandler Application.ThreadException, AddressOf Failed
+        AddHandler Application.ThreadException, AddressOf Failed
         mDeadline = Now.AddSeconds(60)
         Using timer As New Timer With {.Interval = 20}
             AddHandler timer.Tick, AddressOf Tick
@@ -50,7 +52,7 @@ Module UI
             Do While mSteps.Count > 0 AndAlso mError Is Nothing
                 Application.DoEvents()
                 Threading.Thread.Sleep(5)
-                If Now > mDeadline Then mError = New TimeoutException(mSteps.Count & " steps left")
+                If Now > mDeadline Then mError = New TimeoutException(State())
             Loop
             timer.Stop()
         End Using
@@ -58,9 +60,14 @@ Module UI
         If mError IsNot Nothing Then Throw New Exception("step failed: " & mError.Message, mError)
     End Sub
 
+    ' An error the program does not handle fails the test with its own message.
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        If mError Is Nothing Then mError = e.Exception
+    End Sub
+
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         If mError IsNot Nothing Then CloseDialogs() : Return
-        If Now > mDeadline Then mError = New TimeoutException(mSteps.Count & " steps left; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & If(f Is Form.ActiveForm, "*", "")))) : Return
+        If Now > mDeadline Then mError = New TimeoutException(State()) : Return
         If mSteps.Count = 0 Then Return
         Dim stp As Func(Of Boolean) = mSteps(0)
         mSteps.RemoveAt(0)
@@ -77,6 +84,11 @@ Module UI
             nested.Dispose()
         End Try
     End Sub
+
+    Private Function State() As String
+        Return mSteps.Count & " steps left; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & If(f Is Form.ActiveForm, "*", ""))) &
+               "; focus: " & If(Form.ActiveForm?.ActiveControl?.Name, "-") & "; X: " & XActiveWindow("getactivewindow getwindowname") & "; messages: " & String.Join(" | ", Messages)
+    End Function
 
     Private Sub CloseDialogs()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()

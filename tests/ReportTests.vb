@@ -1,0 +1,73 @@
+' J9 invoice monitor, J10 ledger monitor, J11-J16 the Excel reports.
+<TestFixture, NonParallelizable>
+Public Class ReportTests
+    ' Rows of a monitor's grid, columns date, text, quantity, price, amount, balance, joined by "/".
+    Private Shared Function Rows(ByVal grid As DataGridView) As String()
+        Return Enumerable.Range(0, grid.RowCount).Select(Function(r) String.Join("/", Enumerable.Range(0, 6).Select(Function(c) CStr(grid(c, r).Value)))).ToArray()
+    End Function
+
+    ' A previous balance of 1,000; a 10 % sale, an 8 % sale (marked "*") and a payment; the tax
+    ' is worked out per invoice (intTax 0) at 10 % and 8 %.
+    Public Shared Sub SaveBillingData()
+        gudtSettei.sngTax = 10
+        SaveTokui(Customer("0001", "東京商事", 1000))
+        SaveUriDen("DAT", Line(20241005, 1, 1, "商品A", 2, 1000, 1, 99), Line(20241010, 1, 2, "米*", 1, 500, 2, 99),
+                   Line(20241015, 1, -1, "現金", 1, 300), Line(20241105, 1, 1, "来月分", 1, 9999, 3, 99))
+        Dim kei As New gutpDenkei
+        kei.intTokui = 1
+        SaveKei(kei, kei, kei)
+    End Sub
+
+    <Test>
+    Public Sub J09_InvoiceMonitorShowsLinesTaxAndBalance()
+        Dim menu As frmMenu01 = Start()
+        SaveBillingData()
+        Dim frm As Func(Of frmMonita01) = Function() F.frmMonita01
+        Dim h As Func(Of frmUTokui_h) = Function() F.frmUTokui_h
+        Dim shown As String() = Nothing
+        Run(Act(Sub() menu.btnMonita01.PerformClick()),
+            Focused(Function() frm().txtInput0),
+            Keys(frm, "F5"),
+            Keys(h, "F3"),
+            Focused(Function() h().grdGrid),
+            Keys(h, "Return"),
+            Enter(Function() frm().txtInput1, "241031"),
+            Focused(Function() frm().txtInput0),
+            Keys(frm, "F3"),
+            Focused(Function() frm().grdGrid),
+            Act(Sub() shown = Rows(frm().grdGrid)),
+            Keys(frm, "F1"), Focused(Function() frm().txtInput0), Keys(frm, "F1"))
+        Assert.That(shown, [Is].EqualTo({"/前回請求額////1,000",
+                                         "24-10-05/商品A/2/1,000/2,000/3,000",
+                                         "24-10-10/米*/1/500/500/3,500",
+                                         "24-10-15/現金//入金/300/3,200",
+                                         "/消費税10%(対象金額2,000)///200/3,400",
+                                         "/消費税8%(対象金額500)///40/3,440"}))
+    End Sub
+
+    ' The ledger opens with 元帳繰越 (dblKin2) plus what came before the period, then lists the
+    ' period's lines of the year file and the current file in date order.
+    <Test>
+    Public Sub J10_LedgerMonitorCarriesBalanceAndSortsByDate()
+        Dim menu As frmMenu01 = Start()
+        Dim udt As gutpUTokui = Customer("0001", "東京商事")
+        udt.dblKin2 = 10000
+        SaveTokui(udt)
+        SaveUriDen("NEN", Line(20240405, 1, 1, "前月分", 1, 3000), Line(20240510, 1, -1, "振込", 1, 2000))
+        SaveUriDen("DAT", Line(20240503, 1, 1, "商品B", 2, 500))
+        Dim frm As Func(Of frmMonita02) = Function() F.frmMonita02
+        Dim shown As String() = Nothing
+        Run(Act(Sub() menu.btnMonita02.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "240501"),
+            Enter(Function() frm().txtInput2, "240531"),
+            Focused(Function() frm().txtInput0),
+            Keys(frm, "F3"),
+            Focused(Function() frm().grdGrid),
+            Act(Sub() shown = Rows(frm().grdGrid)),
+            Keys(frm, "F1"), Focused(Function() frm().txtInput0), Keys(frm, "F1"))
+        Assert.That(shown, [Is].EqualTo({"/前回請求額////13,000",
+                                         "24-05-03/商品B/2/500/1,000/14,000",
+                                         "24-05-10/振込//入金/2,000/12,000"}))
+    End Sub
+End Class

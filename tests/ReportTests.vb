@@ -70,4 +70,30 @@ Public Class ReportTests
                                          "24-05-03/商品B/2/500/1,000/14,000",
                                          "24-05-10/振込//入金/2,000/12,000"}))
     End Sub
+
+    ' Printed invoice: the summary row and the lines billed up to the billing date, with the tax
+    ' lines worked out for the invoice.
+    <Test>
+    Public Sub J11_InvoicePrinted()
+        Dim menu As frmMenu01 = Start()
+        SaveBillingData()
+        gudtSettei.strNa = "山田商店"
+        Dim frm As Func(Of frmExcel01) = Function() F.frmExcel01
+        Run(Act(Sub() menu.btnExcel01.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0001"),
+            Enter(Function() frm().txtInput2, "241031"),
+            Focused(Function() frm().txtInput3),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            WaitFor(Function() frm().btnF1.Text = "終了(F1)" AndAlso frm().txtInput0.Focused),
+            Keys(frm, "F1"))
+        Dim page = Cells("請求書_PrintOut1.xlsx")
+        Assert.That(IO.File.Exists(Folder & "請求書_PrintOut2.xlsx"), [Is].False)
+        Assert.That({"R3", "W1", "Z1", "AB1", "B6", "B12", "F12", "J12", "N12", "N13", "R12", "R13", "Z12", "B45"}.Select(Function(c) If(page.ContainsKey(c), page(c), "")),
+                    [Is].EqualTo({"山田商店", "24", "10", "31", "東京商事  様", "1000", "300", "700", "2200", "(税200)", "540", "(税40)", "3440", "1"}))
+        Assert.That(Enumerable.Range(16, 6).Select(Function(r) String.Join("/", {"B", "F", "R", "U", "Z"}.Select(Function(c) If(page.ContainsKey(c & r), page(c & r), "")))),
+                    [Is].EqualTo({"24-10-05/商品A/2/1000/2000", "24-10-10/米*/1/500/500", "24-10-15/現金//御入金/300",
+                                  "/外税消費税10%(対象金額2,000)///200", "/外税消費税 8%(対象金額500)///40", "////"}))
+    End Sub
 End Class

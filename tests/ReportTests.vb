@@ -96,4 +96,88 @@ Public Class ReportTests
                     [Is].EqualTo({"24-10-05/商品A/2/1000/2000", "24-10-10/米*/1/500/500", "24-10-15/現金//御入金/300",
                                   "/外税消費税10%(対象金額2,000)///200", "/外税消費税 8%(対象金額500)///40", "////"}))
     End Sub
+
+    ' Cells of a row as "A/B/C..." for the given columns.
+    Private Shared Function Row(ByVal sheet As Dictionary(Of String, String), ByVal intRow As Integer, ByVal strCols As String) As String
+        Return String.Join("/", strCols.Select(Function(c) If(sheet.ContainsKey(c & intRow), sheet(c & intRow), "")))
+    End Function
+
+    <Test>
+    Public Sub J12_BillingListWorkbook()
+        Dim menu As frmMenu01 = Start()
+        SaveBillingData()
+        FileOpen(90, Folder & "UTokui.dat", OpenMode.Random, , , Len(gudtUTokui))
+        FilePut(90, Customer("0002", "大阪物産", 500), 2)
+        FileClose(90)
+        Dim frm As Func(Of frmExcel02) = Function() F.frmExcel02
+        Run(Act(Sub() menu.btnExcel02.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0002"),
+            Enter(Function() frm().txtInput2, "241031"),
+            Focused(Function() frm().txtInput3),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            CloseWindow("請求一覧表.xlsx"),
+            Keys(frm, "F1"))
+        Dim sheet = Cells("請求一覧表.xlsx")
+        Assert.That(Row(sheet, 5, "ABCDEFGHJKLMNOP"), [Is].EqualTo("0001/東京商事/1000/300/700/2500/240/3440/2000/200/500/40///"))
+        Assert.That(Row(sheet, 6, "ABCDEFGH"), [Is].EqualTo("0002/大阪物産/500//500///500"))
+        Assert.That(Row(sheet, 7, "BCDH"), [Is].EqualTo("合計/1500/300/3940"))
+    End Sub
+
+    ' 5,000 carried in the ledger (dblKin2); a sale before the period; in the period a sale, a
+    ' payment and a 消費税 line. A second customer has only a carried balance.
+    Private Shared Sub SaveLedgerData()
+        gudtSettei.sngTax = 10
+        Dim udt As gutpUTokui = Customer("0001", "東京商事")
+        udt.dblKin2 = 5000
+        Dim udt2 As gutpUTokui = Customer("0002", "大阪物産")
+        udt2.dblKin2 = 700
+        SaveTokui(udt, udt2)
+        SaveUriDen("NEN", Line(20240410, 1, 1, "前期", 1, 1000))
+        SaveUriDen("DAT", Line(20240510, 1, 1, "商品", 2, 1500), Line(20240520, 1, -1, "振込", 1, 800), Line(20240531, 1, 1, "消費税", 1, 300))
+    End Sub
+
+    <Test>
+    Public Sub J13_CustomerSummaryWorkbook()
+        Dim menu As frmMenu01 = Start()
+        SaveLedgerData()
+        Dim frm As Func(Of frmExcel03) = Function() F.frmExcel03
+        Run(Act(Sub() menu.btnExcel03.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0002"),
+            Enter(Function() frm().txtInput2, "240501"),
+            Enter(Function() frm().txtInput3, "240531"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            CloseWindow("得意先集計表.xlsx"),
+            Keys(frm, "F1"))
+        Dim sheet = Cells("得意先集計表.xlsx")
+        Assert.That(Row(sheet, 5, "ABCDEFGHIJ"), [Is].EqualTo("0001/東京商事/6000/800/5200/3000/300/8500/300/0"))
+        Assert.That(Row(sheet, 6, "ABCDEFGHIJ"), [Is].EqualTo("0002/大阪物産/700/0/700/0/0/700/0/0"))
+        Assert.That(Row(sheet, 7, "BCH"), [Is].EqualTo("合計/6700/9200"))
+    End Sub
+
+    <Test>
+    Public Sub J14_CustomerLedgerPrinted()
+        Dim menu As frmMenu01 = Start()
+        SaveLedgerData()
+        Dim frm As Func(Of frmExcel04) = Function() F.frmExcel04
+        Run(Act(Sub() menu.btnExcel04.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0002"),
+            Enter(Function() frm().txtInput2, "240501"),
+            Enter(Function() frm().txtInput3, "240531"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F1"))
+        Dim page = Cells("売上台帳tmp_PrintOut1.xlsx")
+        Assert.That(Row(page, 2, "A") & "|" & Row(page, 3, "A"), [Is].EqualTo("0001 東京商事|期間=240501 ～ 240531"))
+        Assert.That(Enumerable.Range(5, 5).Select(Function(r) Row(page, r, "ABCDEF")),
+                    [Is].EqualTo({"/繰越////6000", "24-05-10/商品/2/1500/3000/9000", "24-05-20/入金＞＞振込//入金/800/8200",
+                                  "24-05-31/消費税/1/300/300/8500", "/////"}))
+        Assert.That(IO.File.Exists(Folder & "売上台帳tmp_PrintOut2.xlsx"), [Is].False, "a customer with only a carried balance, while chkPrint is checked")
+        Assert.That(Row(Cells("売上台帳tmp.xlsx"), 6, "A"), [Is].EqualTo(""))
+    End Sub
 End Class

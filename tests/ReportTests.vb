@@ -180,4 +180,58 @@ Public Class ReportTests
         Assert.That(IO.File.Exists(Folder & "売上台帳tmp_PrintOut2.xlsx"), [Is].False, "a customer with only a carried balance, while chkPrint is checked")
         Assert.That(Row(Cells("売上台帳tmp.xlsx"), 6, "A"), [Is].EqualTo(""))
     End Sub
+
+    ' No start date: every year file is read once (UriDen.024 here), then the current file.
+    <Test>
+    Public Sub J15_SalesDetailWorkbookWithBlankStartDate()
+        Dim menu As frmMenu01 = Start()
+        SaveBillingData()
+        SaveUriDen("024", Line(20240310, 1, 1, "旧", 1, 400))
+        Dim frm As Func(Of frmExcel05) = Function() F.frmExcel05
+        Run(Act(Sub() menu.btnExcel05.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0001"),
+            Focused(Function() frm().txtInput2),
+            Keys(frm, "Down"),
+            Enter(Function() frm().txtInput3, "241031"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            CloseWindow("売上明細一覧表.xlsx"),
+            Keys(frm, "F1"))
+        Dim sheet = Cells("売上明細一覧表.xlsx")
+        Assert.That(Enumerable.Range(5, 5).Select(Function(r) Row(sheet, r, "ABCDEFG")),
+                    [Is].EqualTo({"0001/東京商事/24-03-10/旧/1/400/400", "0001/東京商事/24-10-05/商品A/2/1000/2000",
+                                  "0001/東京商事/24-10-10/米*/1/500/500", "/売上合計/////2900", "//////"}))
+        Assert.That(IO.Directory.GetFiles(Folder, "UriDen.*").Length, [Is].LessThan(40))
+    End Sub
+
+    ' Two payments in the year file and the current file, no start date: a row each under its
+    ' kind's column, then the 入金合計 row.
+    <Test>
+    Public Sub J16_PaymentDetailWorkbookTotalsTwoPayments()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        Dim kind As New gutpKubun
+        FileOpen(90, Folder & "NKubun.dat", OpenMode.Random, , , Len(kind))
+        kind.strNa = "現金" : FilePut(90, kind, 1)
+        kind.strNa = "振込" : FilePut(90, kind, 2)
+        FileClose(90)
+        SaveUriDen("024", Line(20240915, 1, -1, "現金", 1, 300))
+        SaveUriDen("DAT", Line(20241005, 1, 1, "商品A", 1, 999), Line(20241020, 1, -2, "振込", 1, 1200))
+        Dim frm As Func(Of frmExcel06) = Function() F.frmExcel06
+        Run(Act(Sub() menu.btnExcel06.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "0001"),
+            Focused(Function() frm().txtInput2),
+            Keys(frm, "Down"),
+            Enter(Function() frm().txtInput3, "241031"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Keys(frm, "F3"),
+            CloseWindow("入金明細一覧表.xlsx"),
+            Keys(frm, "F1"))
+        Dim sheet = Cells("入金明細一覧表.xlsx")
+        Assert.That(Enumerable.Range(4, 4).Select(Function(r) Row(sheet, r, "ABCDEFO")),
+                    [Is].EqualTo({"得意先C/得意先名/日付/入金額/現金/振込/その他", "0001/東京商事/24-09-15/300/300//",
+                                  "0001/東京商事/24-10-20/1200//1200/", "/入金合計//1500/300/1200/0"}))
+    End Sub
 End Class

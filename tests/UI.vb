@@ -36,7 +36,14 @@ Module UI
         Messages.Clear()
         mReadySince.Clear()
         Global.WindowsApplication1.My.MyProject.Forms.frmStart01.Show()
-        Return Global.WindowsApplication1.My.MyProject.Forms.frmMenu01
+        ' The menu is settled as the active window before the test goes on.
+        Dim menu As frmMenu01 = Global.WindowsApplication1.My.MyProject.Forms.frmMenu01
+        Dim dtmUntil As Date = Now.AddSeconds(10)
+        Do Until Ready(menu) OrElse Now > dtmUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return menu
     End Function
 
     Public Sub Run(ByVal ParamArray steps() As Func(Of Boolean))
@@ -116,7 +123,7 @@ Module UI
 
     ' Waits until the screen is the active window.
     Public Function Shown(ByVal frm As Func(Of Form)) As Func(Of Boolean)
-        Return Function() Form.ActiveForm IsNot Nothing AndAlso Form.ActiveForm Is frm()
+        Return Function() Active(frm())
     End Function
 
     ' Keys pressed on the keyboard (xdotool key names such as F3, Return, Escape) once the screen
@@ -148,7 +155,7 @@ Module UI
     ' Moves the focus into the box, as a click on it does.
     Public Function Click(ByVal box As Func(Of Control)) As Func(Of Boolean)
         Return Function()
-                   If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot box().FindForm() Then Return False
+                   If Not Active(box().FindForm()) Then Return False
                    If Not box().Focused Then box().Focus()
                    Return box().Focused
                End Function
@@ -165,9 +172,14 @@ Module UI
     End Function
 
     ' The screen is the active window, in the program and in the X server.
+    ' Mono gives no ActiveForm for a dialog instance shown a second time, so its focus counts too.
+    Private Function Active(ByVal frm As Form) As Boolean
+        Return Form.ActiveForm Is frm OrElse (frm.Visible AndAlso frm.ContainsFocus)
+    End Function
+
     ' It must have stayed so for a moment, so that the window manager's activation has reached it.
     Private Function Ready(ByVal frm As Form) As Boolean
-        If Form.ActiveForm Is Nothing OrElse Form.ActiveForm IsNot frm OrElse XActiveWindow("getactivewindow getwindowname") <> frm.Text Then
+        If Not Active(frm) OrElse XActiveWindow("getactivewindow getwindowname") <> frm.Text Then
             mReadySince.Remove(frm)
             Return False
         End If
@@ -186,11 +198,13 @@ Module UI
 
     ' Closes the window with that title once it is open (the Excel stand-in's window), as the user does.
     Public Function CloseWindow(ByVal strTitle As String) As Func(Of Boolean)
+        Dim blnSeen As Boolean = False
         Return Function()
                    Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = strTitle)
-                   If frm Is Nothing Then Return False
-                   frm.Close()
-                   Return True
+                   If frm Is Nothing Then Return blnSeen
+                   blnSeen = True
+                   If frm.Visible Then frm.Close()
+                   Return False
                End Function
     End Function
 
@@ -198,7 +212,7 @@ Module UI
     Public Function Answer(Optional ByVal result As DialogResult = DialogResult.OK) As Func(Of Boolean)
         Return Function()
                    Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                   If box Is Nothing Then Return False
+                   If box Is Nothing OrElse Not Ready(box) Then Return False
                    Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
                    Dim buttons() As Button = box.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
                    buttons.First(Function(b) b IsNot Nothing AndAlso b.Text = result.ToString()).PerformClick()

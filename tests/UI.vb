@@ -196,15 +196,17 @@ Module UI
         End Using
     End Function
 
-    ' Closes the window with that title once it is open (the Excel stand-in's window), as the user does.
+    ' Closes the window with that title (the Excel stand-in's) once it is shown.
     Public Function CloseWindow(ByVal strTitle As String) As Func(Of Boolean)
         Dim blnSeen As Boolean = False
         Return Function()
-                   Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = strTitle)
-                   If frm Is Nothing Then Return blnSeen
-                   blnSeen = True
-                   If frm.Visible Then frm.Close()
-                   Return False
+                   If Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = strTitle) Then
+                       blnSeen = True
+                       Dim frm As Form = Application.OpenForms.Cast(Of Form).First(Function(f) f.Text = strTitle)
+                       If frm.Visible Then frm.Close()
+                       Return False
+                   End If
+                   Return blnSeen
                End Function
     End Function
 

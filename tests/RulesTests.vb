@@ -92,4 +92,22 @@ Public Class RulesTests
         FileClose(90)
         Assert.That(kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("235/" & dblZei))
     End Sub
+
+    ' The mistakes a user meets in a screen: an unknown code and an invalid date keep the focus
+    ' in their box; an empty code does too.
+    <Test>
+    Public Sub UnknownCodeAndInvalidDateAreNotTakenUp()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        Dim frm As Func(Of frmMonita01) = Function() F.frmMonita01
+        Dim seen As New List(Of String)
+        Dim Note As Func(Of String, Func(Of Boolean)) = Function(strWhat) Act(Sub() seen.Add(strWhat & ":" & frm().ActiveControl.Name & ":" & frm().lblTokui.Text))
+        Run(Act(Sub() menu.btnMonita01.PerformClick()),
+            Enter(Function() frm().txtInput0, "9999"), Pause(500), Note("unknown"),
+            Enter(Function() frm().txtInput0, ""), Pause(500), Note("empty"),
+            Enter(Function() frm().txtInput0, "0001"),
+            Enter(Function() frm().txtInput1, "241399"), Pause(500), Note("date"),
+            Keys(frm, "F1"))
+        Assert.That(seen, [Is].EqualTo({"unknown:txtInput0:", "empty:txtInput0:", "date:txtInput1:東京商事"}))
+    End Sub
 End Class

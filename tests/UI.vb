@@ -121,6 +121,15 @@ Module UI
         Return condition
     End Function
 
+    ' Lets the program handle what was typed when nothing on the screen shows it.
+    Public Function Pause(ByVal intMilliseconds As Integer) As Func(Of Boolean)
+        Dim dtmStart As Date = Date.MinValue
+        Return Function()
+                   If dtmStart = Date.MinValue Then dtmStart = Now
+                   Return (Now - dtmStart).TotalMilliseconds >= intMilliseconds
+               End Function
+    End Function
+
     ' Waits until the screen is the active window.
     Public Function Shown(ByVal frm As Func(Of Form)) As Func(Of Boolean)
         Return Function() Active(frm())

@@ -141,11 +141,6 @@ Module UI
         Return Function() Xdotool(frm(), "key --delay 40 " & strKeys)
     End Function
 
-    ' Text typed on the keyboard into the box, once it has the focus.
-    Public Function Type(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)
-        Return Function() box().Focused AndAlso Xdotool(box().FindForm(), "type --delay 40 '" & strText & "'")
-    End Function
-
     ' Once the program has put the focus in the box, puts the text into it as typed and confirms
     ' it with Enter.
     Public Function Enter(ByVal box As Func(Of Control), ByVal strText As String) As Func(Of Boolean)

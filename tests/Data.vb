@@ -26,6 +26,22 @@ Module Data
         Return udt
     End Function
 
+    Public Sub SaveProduct(ByVal strCode As String, ByVal strName As String, ByVal dblTanka As Double)
+        Dim udt As New gutpSyohin
+        udt.strCode = strCode : udt.strNa = strName : udt.dblUtanka = dblTanka
+        FileOpen(90, Folder & "Syohin.dat", OpenMode.Random, , , Len(udt))
+        FilePut(90, udt, LOF(90) \ Len(udt) + 1)
+        FileClose(90)
+    End Sub
+
+    Public Sub SaveKind(ByVal intKind As Integer, ByVal strName As String)
+        Dim udt As New gutpKubun
+        udt.strCode = CStr(intKind) : udt.strNa = strName
+        FileOpen(90, Folder & "NKubun.dat", OpenMode.Random, , , Len(udt))
+        FilePut(90, udt, intKind)
+        FileClose(90)
+    End Sub
+
     Public Sub SaveTokui(ByVal ParamArray recs() As gutpUTokui)
         FileOpen(90, Folder & "UTokui.dat", OpenMode.Random, , , Len(recs(0)))
         For i As Integer = 0 To recs.Length - 1

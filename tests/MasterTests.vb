@@ -141,11 +141,8 @@ Public Class MasterTests
     <Test>
     Public Sub J21_ProductLookupHandsBackRecordAndListsToExcel()
         Dim menu As frmMenu01 = Start()
-        Dim udt As New gutpSyohin
-        FileOpen(90, Folder & "Syohin.dat", OpenMode.Random, , , Len(udt))
-        udt.strCode = "20" : udt.strNa = "ぶどう" : udt.dblUtanka = 300 : FilePut(90, udt, 1)
-        udt.strCode = "10" : udt.strNa = "いちご" : udt.dblUtanka = 1234.5 : FilePut(90, udt, 2)
-        FileClose(90)
+        SaveProduct("20", "ぶどう", 300)
+        SaveProduct("10", "いちご", 1234.5)
         Dim frm As Func(Of frmMaster02) = Function() F.frmMaster02
         Dim h As Func(Of frmSyohin_h) = Function() F.frmSyohin_h
         Run(Act(Sub() menu.btnMaster02.PerformClick()),

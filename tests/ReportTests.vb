@@ -211,11 +211,8 @@ Public Class ReportTests
     Public Sub J16_PaymentDetailWorkbookTotalsTwoPayments()
         Dim menu As frmMenu01 = Start()
         SaveTokui(Customer("0001", "東京商事"))
-        Dim kind As New gutpKubun
-        FileOpen(90, Folder & "NKubun.dat", OpenMode.Random, , , Len(kind))
-        kind.strNa = "現金" : FilePut(90, kind, 1)
-        kind.strNa = "振込" : FilePut(90, kind, 2)
-        FileClose(90)
+        SaveKind(1, "現金")
+        SaveKind(2, "振込")
         SaveUriDen("024", Line(20240915, 1, -1, "現金", 1, 300))
         SaveUriDen("DAT", Line(20241005, 1, 1, "商品A", 1, 999), Line(20241020, 1, -2, "振込", 1, 1200))
         Dim frm As Func(Of frmExcel06) = Function() F.frmExcel06

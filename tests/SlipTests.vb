@@ -1,14 +1,6 @@
 ' J6 sales slips, J7 payments.
 <TestFixture, NonParallelizable>
 Public Class SlipTests
-    Private Shared Sub SaveProduct(ByVal strCode As String, ByVal strName As String, ByVal dblTanka As Double)
-        Dim udt As New gutpSyohin
-        udt.strCode = strCode : udt.strNa = strName : udt.dblUtanka = dblTanka
-        FileOpen(90, Folder & "Syohin.dat", OpenMode.Random, , , Len(udt))
-        FilePut(90, udt, LOF(90) \ Len(udt) + 1)
-        FileClose(90)
-    End Sub
-
     ' A new slip of two lines (a product, and free text at the reduced rate), then opened again
     ' through F5's slip list and its quantity changed.
     <Test>
@@ -95,14 +87,6 @@ Public Class SlipTests
         Assert.That(Messages, [Is].EqualTo({"No. 2 行を削除します。", "入力編集中の伝票を削除または、取消します。"}))
         Assert.That(after, [Is].EqualTo("A1/1,D1/2,C1/99"))
         Assert.That(Lines(), [Is].EqualTo("A0/1,D0/2,C0/99"))
-    End Sub
-
-    Private Shared Sub SaveKind(ByVal intKind As Integer, ByVal strName As String)
-        Dim udt As New gutpKubun
-        udt.strCode = CStr(intKind) : udt.strNa = strName
-        FileOpen(90, Folder & "NKubun.dat", OpenMode.Random, , , Len(udt))
-        FilePut(90, udt, intKind)
-        FileClose(90)
     End Sub
 
     ' A payment entered and saved, then F8 to the payment list, and its amount edited there.

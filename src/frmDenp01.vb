@@ -1165,6 +1165,7 @@ Public Class frmDenp01
                 mdblTanka(mintMaxNo) = 0
                 mdblKin(mintMaxNo) = 0
                 mintMaxNo -= 1
+                mTaxKingaku()                   '金額セット
                 mSetTextData()                  '表示データを更新
                 mctlScode(intRow).Focus()       'カーソルを戻す
             End If

@@ -46,12 +46,17 @@ Public Class SlipTests
         Assert.That(kei.intTokui & "/" & kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("1/800/0"))
     End Sub
 
-    ' Slip 1 opened by its number: line 2 deleted (F4), a line inserted before the last (F2) and
-    ' filled, saved; then the whole slip deleted (F3), which keeps its lines with no customer.
+    ' Slip 1 opened by its number: a line inserted before line 2 (F2) and filled, then line 3
+    ' deleted (F4) and saved with nothing typed after it, so the slip's total and tax (per slip,
+    ' 10 %) are those of the lines left; then the whole slip deleted (F3), which keeps its lines
+    ' with no customer.
     <Test>
     Public Sub J06_SlipLinesDeletedAndInsertedThenSlipDeleted()
         Dim menu As frmMenu01 = Start()
-        SaveTokui(Customer("0001", "東京商事"))
+        gudtSettei.sngTax = 10
+        Dim udt As gutpUTokui = Customer("0001", "東京商事")
+        udt.intTax = 1
+        SaveTokui(udt)
         SaveUriDen("DAT", Line(20241010, 1, 0, "A", 1, 100, 1, 1), Line(20241010, 1, 0, "B", 1, 200, 1, 2), Line(20241010, 1, 0, "C", 1, 300, 1, 99))
         Dim kei As New gutpDenkei
         kei.intTokui = 1
@@ -66,26 +71,32 @@ Public Class SlipTests
             Focused(Function() frm().txtScode0),
             Keys(frm, "Down"),
             Focused(Function() frm().txtScode1),
-            Keys(frm, "F4"),
-            Answer(DialogResult.OK),
-            Focused(Function() frm().txtScode1),
             Keys(frm, "F2"),
             Enter(Function() frm().txtScode1, ""),
             Enter(Function() frm().txtHinmei1, "D"),
             Enter(Function() frm().txtSuryo1, "1"),
             Enter(Function() frm().txtTanka1, "50"),
             Focused(Function() frm().txtScode2),
+            Keys(frm, "F4"),
+            Answer(DialogResult.OK),
+            Focused(Function() frm().txtScode2),
             Keys(frm, "F1"),
             Focused(Function() frm().txtInput0),
-            Act(Sub() after = Lines()),
+            Act(Sub()
+                    after = Lines()
+                    FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(kei))
+                    FileGet(90, kei, 1)
+                    FileClose(90)
+                End Sub),
             Enter(Function() frm().txtInput0, "1"),
             Focused(Function() frm().txtScode0),
             Keys(frm, "F3"),
             Answer(DialogResult.OK),
             Focused(Function() frm().txtInput0),
             Keys(frm, "F1"))
-        Assert.That(Messages, [Is].EqualTo({"No. 2 行を削除します。", "入力編集中の伝票を削除または、取消します。"}))
+        Assert.That(Messages, [Is].EqualTo({"No. 3 行を削除します。", "入力編集中の伝票を削除または、取消します。"}))
         Assert.That(after, [Is].EqualTo("A1/1,D1/2,C1/99"))
+        Assert.That(kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("450/45"))
         Assert.That(Lines(), [Is].EqualTo("A0/1,D0/2,C0/99"))
     End Sub
 

@@ -1073,7 +1073,7 @@ altErr:
         End If
         If (VB.Len(lblPDF.Text) <= 3) Then
             MsgBox("出力先として無効なフォルダです。")
-            rdoPrint.Focus()
+            rdoPrint.Checked = True
         End If
         txtInput0.Focus()
 
@@ -1097,7 +1097,7 @@ altErr:
         End If
         If (VB.Len(lblPDF.Text) <= 3) Then
             MsgBox("出力先として無効なフォルダです。")
-            rdoPrint.Focus()
+            rdoPrint.Checked = True
         End If
         txtInput0.Focus()
 

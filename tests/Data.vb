@@ -90,6 +90,14 @@ Module Data
         Return list
     End Function
 
+    Public Function ReadKei(ByVal intRec As Integer) As gutpDenkei
+        Dim udt As New gutpDenkei
+        FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(udt))
+        FileGet(90, udt, intRec)
+        FileClose(90)
+        Return udt
+    End Function
+
     Public Function ReadSettei() As gutpSettei
         Dim udt As New gutpSettei
         FileOpen(90, Folder & "Settei.dat", OpenMode.Random, , , Len(udt))

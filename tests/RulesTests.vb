@@ -86,10 +86,7 @@ Public Class RulesTests
             Keys(frm, "F1"),
             Focused(Function() frm().txtInput1),
             Keys(frm, "F1"))
-        Dim kei As New gutpDenkei
-        FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(kei))
-        FileGet(90, kei, 1)
-        FileClose(90)
+        Dim kei As gutpDenkei = ReadKei(1)
         Assert.That(kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("235/" & dblZei))
     End Sub
 

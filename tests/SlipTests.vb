@@ -39,10 +39,7 @@ Public Class SlipTests
         Assert.That(recs.Count, [Is].EqualTo(2))
         Assert.That(recs.Select(Function(r) r.intSyo & "/" & Trim(r.strTeki) & "/" & r.sngSuryo & "/" & r.dblUtanka & "/" & r.intDenRec & "/" & r.srtGyoNo & "/" & r.intHi1 & "/" & r.intTokui),
                     [Is].EqualTo({"1/りんご/5/100/1/1/20241010/1", "0/みかん*/2/150/1/99/20241010/1"}))
-        Dim kei As New gutpDenkei
-        FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(kei))
-        FileGet(90, kei, 1)
-        FileClose(90)
+        Dim kei As gutpDenkei = ReadKei(1)
         Assert.That(kei.intTokui & "/" & kei.dblTotal & "/" & kei.dblZei, [Is].EqualTo("1/800/0"))
     End Sub
 
@@ -84,9 +81,7 @@ Public Class SlipTests
             Focused(Function() frm().txtInput0),
             Act(Sub()
                     after = Lines()
-                    FileOpen(90, Folder & "UriDen.KEI", OpenMode.Random, , , Len(kei))
-                    FileGet(90, kei, 1)
-                    FileClose(90)
+                    kei = ReadKei(1)
                 End Sub),
             Enter(Function() frm().txtInput0, "1"),
             Focused(Function() frm().txtScode0),

@@ -387,6 +387,8 @@ Public Class frmDenp01
                         End If
                     End While
 
+                    ' An unknown code keeps the billing party read before, with its tax class.
+                    If intCodeWork = 0 And gudtUriDen.intSeikyu > 0 Then FileGet(15, gudtUTokuiTmp, gudtUriDen.intSeikyu)
                     FileClose(15)
                     If intCodeWork = 0 Then Exit Sub                'データーなし
 
@@ -856,10 +858,10 @@ Public Class frmDenp01
             mstrSuji = ""               'ワーク初期化
             Exit Sub
 
-        ElseIf e.KeyChar < "-" Or e.KeyChar > "9" Then
+        ElseIf e.KeyChar < "-" Or e.KeyChar > "9" Or e.KeyChar = "/" Then
 
-            ' Only characters from "-" through "9" in code order get past this point; all other
-            ' keys are dropped.
+            ' Only characters from "-" through "9" in code order, "/" aside, get past this point;
+            ' all other keys are dropped.
             e.KeyChar = "" : Exit Sub
 
         End If
@@ -1141,8 +1143,8 @@ Public Class frmDenp01
 
         intRow = mintRow                            'カーソル行の保存
         intNo = mintNo
-        ' Nothing happens when the cursor is on the last line or below it.
-        If mintMaxNo <= intNo Then Exit Sub         'すでに行がない時は飛ばす
+        ' Nothing happens when the cursor is below the last line.
+        If mintMaxNo < intNo Then Exit Sub          'すでに行がない時は飛ばす
 
         If mintMaxNo = 1 Then
             btnF3_Click(sender, e)              '明細が１このときは削除ボタンへ
@@ -1165,6 +1167,8 @@ Public Class frmDenp01
                 mdblTanka(mintMaxNo) = 0
                 mdblKin(mintMaxNo) = 0
                 mintMaxNo -= 1
+                ' With the last line gone, the cursor moves up to the new last line.
+                If intNo > mintMaxNo Then mintNo = mintMaxNo : intRow = (mintNo - 1) Mod 10
                 mTaxKingaku()                   '金額セット
                 mSetTextData()                  '表示データを更新
                 mctlScode(intRow).Focus()       'カーソルを戻す
@@ -1619,13 +1623,14 @@ Public Class frmDenp01
             mintRow += 1
         End If
 
-        ' Passing row 9 turns the page. mSetTextData then focuses row 0, whose GotFocus resets
-        ' mintNo from its label.
+        ' Passing row 9 turns the page. mintNo already points at the next line, so the page
+        ' that holds it is shown; mSetTextData then focuses row 0, whose GotFocus resets mintNo
+        ' from its label.
         If mintRow = 10 Then
             mintRow = 0
-            mChangePage(10)         '新しいページへ
+            mChangePage(0)          '新しいページへ
         Else
-            If mintNo < mcintMaxNo Then mEnavleChange(mintRow, True)
+            If mintNo <= mcintMaxNo Then mEnavleChange(mintRow, True)
             mctlScode(mintRow).Focus()  'カーソルセット
         End If
     End Sub

@@ -596,9 +596,9 @@ Partial Public Class frmDenp02
             mstrSuji = ""
         Else
             '数値以外は入力不能　、　”.”は入力不能
-            If e.KeyChar < "-" Or e.KeyChar > "9" Then
-                ' Keys outside "-" to "9" are dropped. Within that range, "-" and "." get their
-                ' own handling below.
+            If e.KeyChar < "-" Or e.KeyChar > "9" Or e.KeyChar = "/" Then
+                ' Keys outside "-" to "9" are dropped, and so is "/". Within that range, "-" and "."
+                ' get their own handling below.
                 e.KeyChar = ""
             Else
                 Dim blnMinusRev As Boolean      '"-"を反転フラグとする

@@ -54,6 +54,7 @@ Public Class frmDenp02b
         ' A customer number of zero marks a payment deleted with F3, so no customer record is read
         ' for it.
         If gudtUriDen.intTokui = 0 Then
+            gudtUTokui.strCode = ""
             gudtUTokui.strNa = "削除された伝票です。"
         Else
             gudtUTokui.strNa = ""
@@ -281,7 +282,7 @@ Public Class frmDenp02b
             End If
 
             '数字(-含む)で無いならば入力を無効とする。
-            If e.KeyChar < "-" Or e.KeyChar > "9" Then
+            If e.KeyChar < "-" Or e.KeyChar > "9" Or e.KeyChar = "/" Then
                 e.KeyChar = Chr(0)
                 Exit Sub
             End If

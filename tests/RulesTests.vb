@@ -58,7 +58,8 @@ Public Class RulesTests
     End Sub
 
     ' Rounding srtHasu 5 (half up) on 3 x 33.35 and on the tax: per line (intTax 2) two lines of
-    ' 15 give 2 each, per slip (intTax 1) 130 gives 13; the line marked "*" is taxed at 8 %.
+    ' 15 give 2 each, per slip (intTax 1) 130 gives 13; the line marked "*" is taxed at 8 %. An
+    ' unknown billing code typed first leaves the tax class of the customer's own.
     <TestCase(2, 10 + 2 + 2 + 8)>
     <TestCase(1, 13 + 8)>
     Public Sub SlipTaxPerLineOrPerSlipWithRounding(ByVal intTax As Integer, ByVal dblZei As Double)
@@ -67,12 +68,16 @@ Public Class RulesTests
         gudtSettei.srtHasu = 5
         Dim udt As gutpUTokui = Customer("0001", "東京商事")
         udt.intTax = intTax
-        SaveTokui(udt)
+        Dim udt2 As gutpUTokui = Customer("0002", "大阪物産")
+        udt2.intTax = 3 - intTax
+        SaveTokui(udt, udt2)
         Dim frm As Func(Of frmDenp01) = Function() F.frmDenp01
         Run(Act(Sub() menu.btnDenp01.PerformClick()),
             Enter(Function() frm().txtInput1, "241010"),
             Enter(Function() frm().txtInput2, "0001"),
-            Enter(Function() frm().txtInput3, "0001"),
+            Enter(Function() frm().txtInput3, "9999"),
+            Click(Function() frm().txtInput2),
+            Enter(Function() frm().txtInput2, "0001"),
             Enter(Function() frm().txtScode0, ""), Enter(Function() frm().txtHinmei0, "A"),
             Enter(Function() frm().txtSuryo0, "3"), Enter(Function() frm().txtTanka0, "33.35"),
             Enter(Function() frm().txtScode1, ""), Enter(Function() frm().txtHinmei1, "B"),

@@ -1,8 +1,8 @@
 ' J6 sales slips, J7 payments.
 <TestFixture, NonParallelizable>
 Public Class SlipTests
-    ' A new slip of two lines (a product, and free text at the reduced rate), then opened again
-    ' through F5's slip list and its quantity changed.
+    ' A new slip of two lines (a product, and free text at the reduced rate; a "/" typed in the
+    ' quantity is dropped), then opened again through F5's slip list and its quantity changed.
     <Test>
     Public Sub J06_SlipNewThenOpenedFromListAndEdited()
         Dim menu As frmMenu01 = Start()
@@ -15,7 +15,8 @@ Public Class SlipTests
             Enter(Function() frm().txtInput3, "0001"),
             Enter(Function() frm().txtScode0, "A01"),
             Enter(Function() frm().txtHinmei0, "りんご"),
-            Enter(Function() frm().txtSuryo0, "3"),
+            Focused(Function() frm().txtSuryo0),
+            Keys(frm, "slash 3 Return"),
             Enter(Function() frm().txtTanka0, "100.0"),
             Enter(Function() frm().txtScode1, ""),
             Enter(Function() frm().txtHinmei1, "みかん*"),
@@ -95,7 +96,37 @@ Public Class SlipTests
         Assert.That(Lines(), [Is].EqualTo("A0/1,D0/2,C0/99"))
     End Sub
 
-    ' A payment entered and saved, then F8 to the payment list, and its amount edited there.
+    ' A slip of 25 lines opened by its number (on its last page), paged up with Up to the first
+    ' page: Enter on the price of line 10 goes on to line 11.
+    <Test>
+    Public Sub J06_EnterOnLineTenOfALongSlipGoesToLineEleven()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveUriDen("DAT", Enumerable.Range(1, 25).Select(Function(i) Line(20241010, 1, 0, "L" & i, 1, 10, 1, CShort(If(i = 25, 99, i)))).ToArray())
+        Dim kei As New gutpDenkei
+        kei.intTokui = 1
+        SaveKei(kei)
+        Dim frm As Func(Of frmDenp01) = Function() F.frmDenp01
+        Run(Act(Sub() menu.btnDenp01.PerformClick()),
+            Focused(Function() frm().txtInput1),
+            Click(Function() frm().txtInput0),
+            Enter(Function() frm().txtInput0, "1"),
+            WaitFor(Function() frm().txtScode0.Focused AndAlso frm().lblNo0.Text = "21"),
+            Keys(frm, "Up"),
+            WaitFor(Function() frm().txtScode0.Focused AndAlso frm().lblNo0.Text = "11"),
+            Keys(frm, "Up"),
+            WaitFor(Function() frm().txtScode0.Focused AndAlso frm().lblNo0.Text = "1"),
+            Click(Function() frm().txtTanka9),
+            Keys(frm, "Return"),
+            WaitFor(Function() frm().txtScode0.Focused AndAlso frm().lblNo0.Text <> "1"),
+            Act(Sub() Assert.That(frm().lblNo0.Text, [Is].EqualTo("11"))),
+            Keys(frm, "F1"),
+            Focused(Function() frm().txtInput0),
+            Keys(frm, "F1"))
+    End Sub
+
+    ' A payment entered and saved, then F8 to the payment list, and its amount edited there; a
+    ' "/" typed in either amount is dropped.
     <Test>
     Public Sub J07_PaymentEnteredThenEditedFromList()
         Dim menu As frmMenu01 = Start()
@@ -109,8 +140,10 @@ Public Class SlipTests
             Enter(Function() frm().txtTokui0, "0001"),
             Enter(Function() frm().txtKubun0, "1"),
             Enter(Function() frm().txtTeki0, "現金"),
-            Enter(Function() frm().txtKin0, "5000"),
+            Focused(Function() frm().txtKin0),
+            Keys(frm, "5 slash 0 0 0 Return"),
             Focused(Function() frm().txtDate1),
+            Act(Sub() Assert.That(frm().txtKin0.Text, [Is].EqualTo("5,000"))),
             Keys(frm, "F1"),
             Focused(Function() frm().txtDate0),
             Keys(frm, "F8"),
@@ -118,7 +151,7 @@ Public Class SlipTests
             Focused(Function() lst().grdGrid),
             Keys(lst, "Return"),
             Click(Function() edt().txtInput4),
-            Enter(Function() edt().txtInput4, "6,000"),
+            Keys(edt, "Escape 6 slash 0 0 0 Return"),
             Focused(Function() edt().txtInput0),
             Keys(edt, "F1"),
             Keys(lst, "F1"),

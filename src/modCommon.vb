@@ -38,7 +38,7 @@ Module modCommon
     Public gcxlInsideHorizontal As Short = 12
     Public gcxlHairline      As Short = 1
     Public gcxlThin          As Short = 2
-    Public gcxlMedium        As Short = 3
+    Public gcxlMedium        As Short = -4138
     Public gcxlUp            As Short = -4162
     Public gstrReadDenpyo As String
     Public gstrCode As String
@@ -326,15 +326,14 @@ Module modCommon
         If gudtSettei.srtNengou = 0 Then
             strYY = "20" + Left(strHi, 2)
         Else
-            strYY = Trim(CInt("20" + Left(strHi, 2)) - gudtSettei.srtNengou + 1)
+            strYY = Trim(CInt(Left(strHi, 2)) + gudtSettei.srtNengou - 1)
         End If
         strYY = strYY + "/" + Mid(strHi, 4, 2)
         strYY = strYY + "/" + Right(strHi, 2)
 
-        ' The offset only shifts the year used for this check. The returned year is always 2000
-        ' plus the first two characters.
+        ' As in gintDate6, the year comes from the string just checked, offset included.
         If gblnDateCheck(strYY) = True Then
-            gintDate8 = 2000 + Val(Left(strHi, 2))
+            gintDate8 = Val(Left(strYY, 4))
             gintDate8 = gintDate8 * 100 + Val(Mid(strHi, 4, 2))
             gintDate8 = gintDate8 * 100 + Val(Right(strHi, 2))
         Else
@@ -361,11 +360,10 @@ Module modCommon
             Else
                 intYY = Fix(intHi / 10000) - gudtSettei.srtNengou + 1
             End If
-            strYY = Trim(intYY) & "-"
+            ' Adding 100 pads the year to two digits, as in gstrDate6: year 6 gives "06-03-15".
+            strYY = Right(Trim(100 + intYY), 2) & "-"
             strYY = strYY & Mid(Trim(intHi), 5, 2) & "-"
             strYY = strYY & Right(Trim(intHi), 2)
-            ' Keeping the last eight characters drops the century. An offset year below 10 is not
-            ' padded, so it comes out as seven characters, such as "6-03-15".
             gstrDate8 = Right(strYY, 8)
         Else
             gstrDate8 = ""

@@ -295,7 +295,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     ' Index: 7 left, 8 top, 9 bottom, 10 right edge, 11 inside vertical, 12 inside horizontal.
-    ' Weight: 1 hairline, 2 thin, 3 medium, 4 thick.
+    ' Weight: 1 hairline, 2 thin, -4138 medium, 4 thick.
     Public Class Border
         Private ReadOnly mRange As IXLRange
         Private ReadOnly mintIndex As Integer
@@ -310,7 +310,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim style As XLBorderStyleValues = XLBorderStyleValues.Thin
                 Select Case CInt(value)
                     Case 1 : style = XLBorderStyleValues.Hair
-                    Case 3 : style = XLBorderStyleValues.Medium
+                    Case -4138 : style = XLBorderStyleValues.Medium
                     Case 4 : style = XLBorderStyleValues.Thick
                 End Select
                 Select Case mintIndex

@@ -177,6 +177,9 @@ Public Class ReportTests
         Assert.That(Enumerable.Range(5, 5).Select(Function(r) Row(page, r, "ABCDEF")),
                     [Is].EqualTo({"/繰越////6000", "24-05-10/商品/2/1500/3000/9000", "24-05-20/入金＞＞振込//入金/800/8200",
                                   "24-05-31/消費税/1/300/300/8500", "/////"}))
+        Using book As New ClosedXML.Excel.XLWorkbook(Folder & "売上台帳tmp_PrintOut1.xlsx")
+            Assert.That(book.Worksheet(1).Cell("A4").Style.Border.TopBorder, [Is].EqualTo(ClosedXML.Excel.XLBorderStyleValues.Medium))
+        End Using
         Assert.That(IO.File.Exists(Folder & "売上台帳tmp_PrintOut2.xlsx"), [Is].False, "a customer with only a carried balance, while chkPrint is checked")
         Assert.That(Row(Cells("売上台帳tmp.xlsx"), 6, "A"), [Is].EqualTo(""))
     End Sub

@@ -32,7 +32,8 @@ Public Class RulesTests
         Assert.That(gintDate8("24-03-15"), [Is].EqualTo(20240315))
         gudtSettei.srtNengou = 2019
         Assert.That({gintDate6("060315"), gintDate6("060230")}, [Is].EqualTo({20240315, 0}))
-        Assert.That({gstrDate6(20240315), gstrDate8(20240315)}, [Is].EqualTo({"060315", "6-03-15"}))
+        Assert.That({gstrDate6(20240315), gstrDate8(20240315)}, [Is].EqualTo({"060315", "06-03-15"}))
+        Assert.That(gintDate8("06-03-15"), [Is].EqualTo(20240315))
     End Sub
 
     <Test>

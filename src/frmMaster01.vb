@@ -163,7 +163,7 @@ Public Class frmMaster01
 
         ' The code, amount and mail fields select all their text. The amount fields also reset the
         ' digit buffer, so typing replaces the old amount instead of adding to it.
-        If (intControlNumber < 1) Or (intControlNumber > 6) Then
+        If (intControlNumber < 1) Or (intControlNumber > 7) Then
             mctlInput(intControlNumber).SelectAll()
             mstrSuji = ""
             Exit Sub

@@ -338,11 +338,12 @@ Public Class frmMaster02
             ' Padding does not affect lookups, because every comparison trims the code.
             gudtSyohin.strCode = Trim(txtInput00.Text) & Space(10)
             gudtSyohin.strNa = Trim(txtInput01.Text)
-            ' A blank or lone "-" price is stored as 0 so the conversion to Double succeeds.
+            ' A blank, lone "-" or other non-numeric price is stored as 0 so the conversion to
+            ' Double succeeds.
             If txtInput02.Text = "" Then
                 txtInput02.Text = 0
             End If
-            If txtInput02.Text = "-" Then
+            If Not IsNumeric(txtInput02.Text) Then
                 txtInput02.Text = 0
             End If
             gudtSyohin.dblUtanka = CType(txtInput02.Text, Double)

@@ -49,7 +49,7 @@ Public Class frmMaster03
     '*  処理概要   :  コード入力
     '********************************************************************************
     Private Sub txtCode_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCode.GotFocus
-        If mintRecode > 0 Then txtName.Focus()
+        If mintRecode > 0 Then txtName.Focus() : Exit Sub
 
         ' A code left in gintRecode is loaded once and then cleared, so the next focus does not
         ' reload it.
@@ -92,7 +92,9 @@ Public Class frmMaster03
             '-- ファイルオープン
             FileOpen(3, gDbNKubun, OpenMode.Random, , , Len(gudtKubun))
 
-            If LOF(3) >= mintRecode Then
+            ' A code past the last record shows an empty name.
+            gudtKubun.strNa = ""
+            If LOF(3) / Len(gudtKubun) >= mintRecode Then
                 '-- ファイル読込
                 FileGet(3, gudtKubun, mintRecode)
             End If
@@ -125,7 +127,7 @@ Public Class frmMaster03
 
     Private Sub txtName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtName.GotFocus
         ' The name cannot be edited until a code is chosen.
-        If mintRecode = 0 Then txtCode.Focus()
+        If mintRecode = 0 Then txtCode.Focus() : Exit Sub
 
         lblHelpMsg.Text = "名称を入力して下さい。"
         btnF1.Text = "登録(F1)"

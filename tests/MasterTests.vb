@@ -74,7 +74,8 @@ Public Class MasterTests
         Assert.That(Trim(udt.strCode), [Is].EqualTo(""))
     End Sub
 
-    ' Kind 11 is refused on Enter, and F1 then closes the screen without writing record 11.
+    ' Kind 11 is refused on Enter, and F1 then closes the screen without writing record 11. Kind 5,
+    ' past the last record, shows an empty name, and a click on the code box keeps F1 as 登録.
     <Test>
     Public Sub J05_PaymentKindSavedAndKind11NotWritten()
         Dim menu As frmMenu01 = Start()
@@ -84,10 +85,19 @@ Public Class MasterTests
             Focused(Function() frm().txtName),
             Act(Sub() frm().txtName.Text = "振込"),
             Keys(frm, "F1"),
+            Enter(Function() frm().txtCode, "5"),
+            Focused(Function() frm().txtName),
+            Act(Sub() frm().txtCode.Focus()),
+            Focused(Function() frm().txtName),
+            Act(Sub() Assert.That(frm().txtName.Text & "/" & frm().btnF1.Text, [Is].EqualTo("/登録(F1)"))),
+            Act(Sub() frm().txtName.Text = "手形"),
+            Keys(frm, "F1"),
             Enter(Function() frm().txtCode, "11"),
             Keys(frm, "F1"))
         Assert.That(menu.OwnedForms.Length + Application.OpenForms.Cast(Of Form).Count(Function(f) f.Name = "frmMaster03"), [Is].EqualTo(0))
-        Assert.That(FileLen(Folder & "NKubun.dat"), [Is].EqualTo(3 * 28))
+        Assert.That(FileLen(Folder & "NKubun.dat"), [Is].EqualTo(5 * 28))
+        Assert.That(gintNkubun("5"), [Is].EqualTo(5))
+        Assert.That(Trim(gudtKubun.strNa), [Is].EqualTo("手形"))
         Assert.That(gintNkubun("3"), [Is].EqualTo(3))
         Assert.That(Trim(gudtKubun.strNa), [Is].EqualTo("振込"))
     End Sub

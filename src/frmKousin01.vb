@@ -217,6 +217,12 @@ Public Class frmKousin01
             txtInput3.Focus()
             Exit Sub
         End If
+        ' An empty end code would take in no customer, yet the update would report success.
+        If Trim(txtInput1.Text) = "" Then
+            MsgBox("得意先終了範囲が設定されていません。", , "得意先確認")
+            txtInput1.Focus()
+            Exit Sub
+        End If
         '初期処理
         For intIdx = 0 To UBound(mctlInput)
             mctlInput(intIdx).Enabled = False
@@ -546,7 +552,8 @@ SKip_0:
         FileClose(61)
 
         '更新日付変更
-        gudtSettei.strUKhi1 = Trim(txtInput2.Text)
+        ' The date saved is the one the update ran with.
+        gudtSettei.strUKhi1 = gstrDate6(mintDate)
         FileOpen(14, gDbSettei, OpenMode.Random, , , Len(gudtSettei))
         FilePut(14, gudtSettei, 1)
         FileClose(14)

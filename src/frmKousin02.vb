@@ -74,9 +74,9 @@ Public Class frmKousin02
         If e.KeyCode = Keys.Enter Then
             Select Case Me.ActiveControl.Name
                 Case "txtInput0"                                    ' 日付（更新日付）
-                    ' gintDate6 returns 0 for input it rejects. Exiting here leaves mintDate and
-                    ' the F3 button as they were.
-                    If gintDate6(txtInput0.Text) = 0 Then Exit Sub
+                    ' gintDate6 returns 0 for input it rejects. The date accepted before is then
+                    ' dropped and F3 hidden, so no update runs with a date the box no longer shows.
+                    If gintDate6(txtInput0.Text) = 0 Then mintDate = 0 : btnF3.Visible = False : Exit Sub
                     ' INPUT VALUE CHECK
                     mintDate = gintDate6(txtInput0.Text)
                     txtInput0.Text = gstrDate6(mintDate)
@@ -92,8 +92,8 @@ Public Class frmKousin02
         End If
 
         If UCase(TypeName(Me.ActiveControl)) = "TEXTBOX" Then
-            ' Escape clears whichever text box has focus.
-            If e.KeyCode = Keys.Escape Then Me.ActiveControl.Text = ""
+            ' Escape clears whichever text box has focus, and with it the accepted date.
+            If e.KeyCode = Keys.Escape Then Me.ActiveControl.Text = "" : mintDate = 0 : btnF3.Visible = False
         Else
         End If
     End Sub
@@ -326,9 +326,8 @@ Public Class frmKousin02
         End If
         FileClose()
 
-        ' The date is saved as the text shown in the box, which gstrDate6 reformatted when Enter
-        ' was pressed.
-        gudtSettei.strUKhi2 = Trim(txtInput0.Text)
+        ' The date saved is the one the update ran with, in the form gstrDate6 shows it.
+        gudtSettei.strUKhi2 = gstrDate6(mintDate)
 
         FileOpen(14, gDbSettei, OpenMode.Random, , , Len(gudtSettei))       ' 設定マスター
         ' The settings master holds a single record at position 1.

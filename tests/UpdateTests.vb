@@ -1,7 +1,7 @@
 ' J17 monthly invoice update, J18 yearly ledger update.
 <TestFixture, NonParallelizable>
 Public Class UpdateTests
-    ' Refused while 締日 is blank; then the billed lines move to UriDen.024 and .NEN with the
+    ' Refused while 締日 is blank, and while the end code is blank; then the billed lines move to UriDen.024 and .NEN with the
     ' invoice's tax lines, the balance is carried, and the later line stays in UriDen.DAT.
     <Test>
     Public Sub J17_MonthlyUpdateCarriesBalanceAndArchivesBilledLines()
@@ -13,7 +13,7 @@ Public Class UpdateTests
         Dim frm As Func(Of frmKousin01) = Function() F.frmKousin01
         Run(Act(Sub() menu.btnKousin01.PerformClick()),
             Enter(Function() frm().txtInput0, "0001"),
-            Enter(Function() frm().txtInput1, "0001"),
+            Enter(Function() frm().txtInput1, ""),
             Enter(Function() frm().txtInput2, "241031"),
             Focused(Function() frm().txtInput3),
             Keys(frm, "F3"),
@@ -21,8 +21,12 @@ Public Class UpdateTests
             Enter(Function() frm().txtInput3, "31"),
             Focused(Function() frm().txtInput0),
             Keys(frm, "F3"),
+            Answer(),
+            Enter(Function() frm().txtInput1, "0001"),
+            Focused(Function() frm().txtInput2),
+            Keys(frm, "F3"),
             Answer())
-        Assert.That(Messages, [Is].EqualTo({"締日が設定されていません。", "正常に更新されました。"}))
+        Assert.That(Messages, [Is].EqualTo({"締日が設定されていません。", "得意先終了範囲が設定されていません。", "正常に更新されました。"}))
         Assert.That(ReadTokui()(0).dblKin1, [Is].EqualTo(3440))
         Dim Texts As Func(Of String, String()) = Function(ext) ReadUriDen(ext).Select(Function(r) r.intHi1 & " " & Trim(r.strTeki) & " " & r.dblUtanka).ToArray()
         Assert.That(Texts("DAT"), [Is].EqualTo({"20241105 来月分 9999"}))
@@ -33,7 +37,8 @@ Public Class UpdateTests
     End Sub
 
     ' Lines of the ledger year after the update date are backed out of the carried balance and
-    ' stay in UriDen.NEN; the earlier ones leave it.
+    ' stay in UriDen.NEN; the earlier ones leave it. A refused date hides F3, and a date typed
+    ' over without Enter is neither used nor saved.
     <Test>
     Public Sub J18_YearlyUpdateCarriesLedgerBalance()
         Dim menu As frmMenu01 = Start()
@@ -41,8 +46,14 @@ Public Class UpdateTests
         SaveUriDen("NEN", Line(20240310, 1, 1, "旧", 1, 400), Line(20241005, 1, 1, "商品A", 2, 1000), Line(20241015, 1, -1, "現金", 1, 300))
         Dim frm As Func(Of frmKousin02) = Function() F.frmKousin02
         Run(Act(Sub() menu.btnKousin02.PerformClick()),
+            Enter(Function() frm().txtInput0, "241231"),
+            WaitFor(Function() frm().btnF3.Visible),
+            Enter(Function() frm().txtInput0, "240931"),
+            Pause(300),
+            Act(Sub() Assert.That(frm().btnF3.Visible, [Is].False, "F3 after a refused date")),
             Enter(Function() frm().txtInput0, "240930"),
             WaitFor(Function() frm().btnF3.Visible),
+            Act(Sub() frm().txtInput0.Text = "241231"),
             Keys(frm, "F3"),
             Answer(DialogResult.OK),
             Answer())

@@ -246,6 +246,9 @@ Public Class frmExcel01
         Dim blnNext As Boolean
         Dim intLine As Integer
         Dim intUriMax As Integer, intUriRec As Integer
+        On Error GoTo altErr
+        ' The date box shows the date confirmed with Enter, which the run uses.
+        txtInput2.Text = gstrDate6(mintDate)
         '
         For intLp = 0 To 3
             mctlInput(intLp).Enabled = False
@@ -553,6 +556,7 @@ Public Class frmExcel01
                         xlApp = CreateObject("Excel.Application")                    ' Excel本体
                         xlBook = xlApp.Workbooks.Open(strKariSheet)                  ' ブック
                         xlSheet = xlBook.Worksheets(1)                               ' シート
+                        strErr = "エラー"
                         ' Events, recalculation and screen updates stay off while cells are
                         ' filled, so Excel does no work between writes.
                         xlApp.EnableEvents = False
@@ -896,7 +900,7 @@ Public Class frmExcel01
                                 dblKin2 = Fix(gdblTmp(5) * 8 / 108 + gudtSettei.srtHasu / 10 + 0.009)
                             End If
                             If dblKin2 = 0 Then
-                                xlSheetodf.Range("EZ" & intLine).Value = ""
+                                xlSheetodf.Range("E" & intLine).Value = ""
                             Else
                                 xlSheetodf.Range("E" & intLine).Value = "'(税" & Format(dblKin2, "###,###") & ")"
                             End If
@@ -992,19 +996,19 @@ Public Class frmExcel01
         btnF1.Text = "終了(F1)"
         txtInput0.Focus()
         Exit Sub
-' This label is reached only from the stop checks in the loops. FileClose with no arguments closes
-' every open file number.
+' Reached from the stop checks in the loops and on any run-time error. FileClose with no arguments
+' closes every open file number; the workbooks of the customer being printed are closed.
 altErr:
         FileClose()
         MsgBox(strErr, MsgBoxStyle.Critical)
-        If strErr = "エラー" Then
+        If xlBook IsNot Nothing Then
             xlApp.DisplayAlerts = False
             xlBook.Close()
             xlApp.Application.Quit()
             xlBook = Nothing
             xlSheet = Nothing
             xlApp = Nothing
-            If rdoPrint.Checked = False Then
+            If xlBookodf IsNot Nothing Then
                 xlAppodf.DisplayAlerts = False
                 xlBookodf.Close()
                 xlAppodf.Application.Quit()

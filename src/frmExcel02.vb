@@ -237,6 +237,8 @@ Public Class frmExcel02
 
     Private Sub btnF3_Click(sender As Object, e As System.EventArgs) Handles btnF3.Click
         On Error GoTo cmmPrint_Click_Err
+        ' The date box shows the date confirmed with Enter, which the run uses.
+        txtInput2.Text = gstrDate6(mintDate)
 
         Dim strMfd As String
         Dim strExcel As String
@@ -282,8 +284,8 @@ Public Class frmExcel02
         intRecord = LOF(1) / Len(gudtUTokui)
         FileClose()
 
-        ' From here on any run-time error reports this text, and the handler then skips closing
-        ' the workbook and Excel. Only the stop paths set another message.
+        ' Until the book is open any run-time error reports this text, and the handler then skips
+        ' closing the workbook and Excel.
         strMsg = "既にＥＸＣＥＬが起動しています。"
         strMfd = gstrMfd & "請求一覧Tmp.xlsx"
         strExcel = gstrExcelDrv & "請求一覧表.xlsx"
@@ -296,6 +298,7 @@ Public Class frmExcel02
 
         xlBook = xlApp.Workbooks.Open(strExcel)
         xlSheet = xlBook.Worksheets(1)
+        strMsg = "エラー"
         xlApp.EnableEvents = False
         ' Calculation, events and screen updating are switched off for the writes and restored at
         ' 919 before saving.

@@ -275,6 +275,8 @@ Public Class frmExcel03
         xlsExcel = CreateObject("Excel.Application")
         xlsWorkbook = xlsExcel.Workbooks.Open(strMotoExcel)
         xlsWorksheet = xlsWorkbook.Worksheets(1)
+        ' Once the book is open, an error is no longer Excel's start and Excel is closed.
+        strMsg = "エラー"
         ' Events, recalculation and redraw are off while cells are filled and are restored before
         ' saving.
         xlsExcel.EnableEvents = False

@@ -278,6 +278,8 @@ Public Class frmExcel04
         Dim intRow As Integer
         Dim intCol As Integer
 
+        ' The date boxes show the dates confirmed with Enter, which the run uses.
+        txtInput2.Text = gstrDate6(mintDate1) : txtInput3.Text = gstrDate6(mintDate2)
         '入力不可
         For intInd = 0 To 4
             mctlInput(intInd).Enabled = False
@@ -317,12 +319,13 @@ Public Class frmExcel04
         'エクセルファイルのオープン
         strMsg = "既にＥＸＣＥＬが起動しています。"
         strExcelFile = gstrMfd & "売上台帳tmp.xlsx"
-        ' strMsg still holds the "already running" text until an abort sets another message. The
-        ' handler closes Excel only when strMsg differs from that text, so the text marks the
-        ' stage before Excel is open.
+        ' strMsg holds the "already running" text until the book is open, and then "エラー" or an
+        ' abort's message. The handler closes Excel only when strMsg differs from that text, so
+        ' the text marks the stage before Excel is open.
         oExcel = CreateObject("Excel.Application")
         oBooks = oExcel.Workbooks.Open(strExcelFile)
         oSheet = oBooks.Worksheets(1)
+        strMsg = "エラー"
         ' Events, automatic calculation and screen updates are off so each cell write in the
         ' customer loop does not recalculate or redraw.
         oExcel.EnableEvents = False

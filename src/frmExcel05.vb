@@ -220,6 +220,8 @@ Public Class frmExcel05
         Dim intRow As Integer
 
         On Error GoTo btnF3_Click_Exit
+        ' The date boxes show the dates confirmed with Enter, which the run uses.
+        txtInput2.Text = gstrDate6(mintDate1) : txtInput3.Text = gstrDate6(mintDate2)
 
         '汎用テキスト使用不可(txtMsg)汎用ボタン使用不可(エンター無効)
         For intI = 0 To 4
@@ -260,6 +262,8 @@ Public Class frmExcel05
         xlApp = CreateObject("Excel.Application")
         xlBook = xlApp.Workbooks.Open(strEXCEL)
         xlSheet = xlBook.Worksheets(1)
+        ' Once the book is open, an error is no longer Excel's start and Excel is closed.
+        strErrMsg = "エラー"
         ' Events, recalculation and screen updates stay off while cells are written and are turned
         ' back on before saving.
         xlApp.EnableEvents = False
@@ -378,8 +382,8 @@ btnF3_Click_Exit:
 
         MsgBox(strErrMsg, vbCritical)
 
-        ' The stop path changes strErrMsg, so the workbook is closed without saving and Excel is
-        ' quit.
+        ' A stop or an error after the book opened changes strErrMsg, so the workbook is closed
+        ' without saving and Excel is quit.
         If Not strErrMsg = "既にＥＸＣＥＬが起動しています。" Then
             xlApp.DisplayAlerts = False
             xlBook.Close()

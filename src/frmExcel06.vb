@@ -214,6 +214,8 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Private Sub btnF3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnF3.Click
         On Error GoTo btnF3_Click_Error
+        ' The date boxes show the dates confirmed with Enter, which the run uses.
+        txtInput2.Text = gstrDate6(mintDate1) : txtInput3.Text = gstrDate6(mintDate2)
 
         Dim i As Integer
         For i = 0 To 4
@@ -253,6 +255,8 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         objExcel = CreateObject("Excel.Application")
         objBook = objExcel.Workbooks.Open(strWorkSheet)
         objSheet = objBook.Worksheets(1)
+        ' Once the book is open, an error is no longer Excel's start and Excel is closed.
+        strMsgOpen = "エラー"
         ' Events, recalculation and screen updates are off while cells are filled. They are turned
         ' back on before the save.
         objExcel.EnableEvents = False
@@ -373,8 +377,8 @@ btnF3_Click_Exit:
 btnF3_Click_Error:
         FileClose() '（ここまで）
         MsgBox(strMsgOpen, MsgBoxStyle.Critical)
-        ' Excel is closed without saving only when the message was changed, that is, when the user
-        ' stopped the run.
+        ' Excel is closed without saving only when the message was changed, that is, once the
+        ' book was open.
         If strMsgOpen <> "既にＥＸＣＥＬが起動しています。" Then
             objExcel.DisplayAlerts = False
             objBook.Close()

@@ -92,6 +92,7 @@ Public Class frmSyohin_h
         txtInput.BackColor = txtInput.BackColor
         chkDel.Enabled = False
         btnF3.Visible = False
+        btnF9.Visible = False
         ' txtInput is disabled, so focus goes to F1 to keep the stop key reachable.
         btnF1.Focus()
 
@@ -278,8 +279,8 @@ STOP_END:
 
             My.Application.DoEvents()
 
-            ' Any runtime error jumps to STOP_END with this text. This text also tells STOP_END
-            ' not to close Excel.
+            ' Any runtime error jumps to STOP_END with this text until the book is open. This text
+            ' also tells STOP_END not to close Excel.
             strMsg = "既にＥＸＣＥＬが起動しています。"
 
             strMotoEXCEL = gstrMfd & "商品情報Tmp.xlsx"
@@ -292,6 +293,8 @@ STOP_END:
 
             bookExcel = appExcel.Workbooks.Open(strSakiEXCEL)
             sheetExcel = bookExcel.Worksheets(1)
+            ' Once the book is open, an error is no longer Excel's start and Excel is closed.
+            strMsg = "エラー"
             sheetExcel.Select()
 
             Dim i As Integer

@@ -147,6 +147,9 @@ Public Class frmUTokui_h
         '「検索Ｆ３」を非表示に設定
         btnF3.Visible = False
 
+        '「ＥＸＣＥＬ出力Ｆ９」を非表示に設定
+        btnF9.Visible = False
+
         'プログレスバー１を可視状態に設定
         pbrProg1.Visible = True
 
@@ -239,6 +242,7 @@ Public Class frmUTokui_h
                     Call gcoSort()
 
                     ' In this loop the stop flag is read only after a match has been stored.
+                    My.Application.DoEvents()
                     If mblnStop = True Then
                         GoTo ExitSub
                     End If
@@ -378,6 +382,7 @@ ExitSub:
         Dim intCount As Integer
         Dim intRecode As Integer
 
+        On Error GoTo ExitSub
         ' Also guards a direct call when there is nothing listed to export.
         If btnF9.Visible = False Then
             ' ＥＸＣＥＬ出力ボタンが非表示の時
@@ -434,6 +439,8 @@ ExitSub:
         xlBook = xlApp.Workbooks.Open(strSaveBook)
 
         xlSheet = xlBook.Worksheets(1)
+        ' Once the book is open, an error is no longer Excel's start and Excel is closed.
+        strErrMsg = "エラー"
 
         xlSheet.Select()
 
@@ -556,8 +563,8 @@ ExitSub:
         If strErrMsg <> "既にＥＸＣＥＬが起動しています。" Then
             ' ブックを閉じてＥＸＣＥＬを終了
             xlApp.DisplayAlerts = False
-            ' Runs only after a stop, since strErrMsg then differs from its first text. Alerts are
-            ' off so the unsaved book closes without a prompt.
+            ' Runs once the book is open, since strErrMsg then differs from its first text. Alerts
+            ' are off so the unsaved book closes without a prompt.
             xlBook.Close()
             xlApp.Application.Quit()
             xlBook = Nothing

@@ -116,10 +116,12 @@ Public Class ReportTests
             Enter(Function() frm().txtInput2, "241031"),
             Focused(Function() frm().txtInput3),
             WaitFor(Function() frm().btnF3.Visible),
+            Act(Sub() frm().txtInput2.Text = "241130"),
             Keys(frm, "F3"),
             CloseWindow("請求一覧表.xlsx"),
             Keys(frm, "F1"))
         Dim sheet = Cells("請求一覧表.xlsx")
+        Assert.That(Row(sheet, 3, "A"), Does.StartWith("期間=241031締め"), "a date typed over without Enter is not the one used")
         Assert.That(Row(sheet, 5, "ABCDEFGHJKLMNOP"), [Is].EqualTo("0001/東京商事/1000/300/700/2500/240/3440/2000/200/500/40///"))
         Assert.That(Row(sheet, 6, "ABCDEFGH"), [Is].EqualTo("0002/大阪物産/500//500///500"))
         Assert.That(Row(sheet, 7, "BCDH"), [Is].EqualTo("合計/1500/300/3940"))

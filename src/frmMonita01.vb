@@ -52,6 +52,15 @@ Public Class frmMonita01
         Me.Dispose()
     End Sub
 
+    Private Sub frmMonita01_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' While the list is being built, closing only requests a stop, as F1 does, so the loop
+        ' ends and closes its files before the form can go.
+        If Me.pbrProg0.Visible = True Then
+            mblnStop = True
+            e.Cancel = True
+        End If
+    End Sub
+
     Private Sub mctlInput_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
         Call mResetGotFocus(sender, e)
         ' This path runs on return from the customer help dialog. The chosen code is placed in
@@ -90,7 +99,8 @@ Public Class frmMonita01
     Private Sub mctlInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim strName As String = CType(sender, TextBox).Name
         If e.KeyCode = Keys.Enter Then
-            mblnChangeInput = True
+            ' Only a value accepted below is kept; a refused one is restored on leaving the box.
+            mblnChangeInput = False
             Select Case Me.ActiveControl.Name
                 Case "txtInput0"
                     ' An unknown code exits here, so focus and the previous mintTokui stay as they

@@ -134,7 +134,8 @@ Public Class frmMonita02
 
         If e.KeyCode = Keys.Enter Then
 
-            mblnChangeInput = True
+            ' Only a value accepted below is kept; a refused one is restored on leaving the box.
+            mblnChangeInput = False
 
             '入力値確認処理(入力ミスがあれば、orFocusを返す)
             Select Case Me.ActiveControl.Name
@@ -620,7 +621,8 @@ TEKIYOU_ERR:
 
                 If gudtUriDen.intHi1 < mintDate1 Then                '開始日付未満
                     If gudtUriDen.intSyo < 0 Then
-                        mdblKuri = mdblKuri - wdblVal
+                        ' A payment's amount is dblUtanka, as in the grid rows.
+                        mdblKuri = mdblKuri - gudtUriDen.dblUtanka
                     Else
                         mdblKuri = mdblKuri + wdblVal
                     End If

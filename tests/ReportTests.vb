@@ -45,6 +45,26 @@ Public Class ReportTests
                                          "/消費税8%(対象金額500)///40/3,440"}))
     End Sub
 
+    ' Closing the window while the list is being built stops the list, as F1 does; the screen
+    ' stays until it is closed again.
+    <Test>
+    Public Sub J09_ClosingDuringTheListStopsIt()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveUriDen("DAT", Enumerable.Range(1, 300).Select(Function(i) Line(20241005, 1, 1, "商品", 1, 10)).ToArray())
+        Dim frm As Func(Of frmMonita01) = Function() F.frmMonita01
+        Run(Act(Sub() menu.btnMonita01.PerformClick()),
+            Enter(Function() frm().txtInput0, "0001"),
+            Focused(Function() frm().txtInput1),
+            Keys(frm, "F3"),
+            WaitFor(Function() frm().grdGrid.RowCount > 5),
+            Act(Sub() frm().Close()),
+            Focused(Function() frm().grdGrid),
+            Act(Sub() Assert.That(frm().grdGrid.RowCount, [Is].LessThan(301))),
+            Keys(frm, "F1"), Focused(Function() frm().txtInput0), Keys(frm, "F1"))
+        Assert.That(Application.OpenForms.Cast(Of Form).Count(Function(f) f.Name = "frmMonita01"), [Is].EqualTo(0))
+    End Sub
+
     ' The ledger opens with 元帳繰越 (dblKin2) plus what came before the period, then lists the
     ' period's lines of the year file and the current file in date order.
     <Test>

@@ -9,7 +9,7 @@ export LANG=ja_JP.UTF-8 MONO_IOMAP=all
 runner=$(ls ~/.nuget/packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe)
 passed=0 failed=0
 for test in $(grep -h -A1 "^    <Test" *.vb | grep -o "Public Sub [A-Za-z0-9_]*" | awk '{print $3}' | sort -u); do
-  mono "$runner" bin/Debug/net48/WindowsApplication1.Tests.dll --inprocess --noresult --where "method == $test" "$@" > /tmp/nunit-$test.log 2>&1
+  timeout 300 mono "$runner" bin/Debug/net48/WindowsApplication1.Tests.dll --inprocess --noresult --where "method == $test" "$@" > /tmp/nunit-$test.log 2>&1
   grep -A3 -E "^[0-9]+\) " /tmp/nunit-$test.log
   read -r p f < <(sed -n 's/.*Passed: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2/p' /tmp/nunit-$test.log | head -1)
   echo "$test: ${p:-0} passed, ${f:-1} failed"

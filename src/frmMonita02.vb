@@ -70,6 +70,15 @@ Public Class frmMonita02
         Dispose()
     End Sub
 
+    Private Sub frmMonita02_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' While a search runs, closing only requests a stop, as F1 does, so the loops end and
+        ' close their files before the form can go.
+        If pbrProg0.Visible = True Then
+            mblnStop = True
+            e.Cancel = True
+        End If
+    End Sub
+
     Private Sub mctlInput_GotFocus(sender As Object, e As System.EventArgs)
 
         Dim wintI As Integer

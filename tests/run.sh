@@ -2,6 +2,7 @@
 # Builds the program and its tests, then runs them under Mono (needs an X display with a window manager).
 # Each test runs in a Mono process of its own: a window the Excel stand-in shows from a lookup
 # leaves Mono's active-window tracking off for the rest of that process.
+# A test that hangs is stopped after 300 s and counts as failed.
 set -u
 cd "$(dirname "$0")"
 dotnet build -nologo -v q WindowsApplication1.Tests.vbproj || exit 1

@@ -48,7 +48,7 @@ Public Class ReportTests
     ' Closing the window while the list is being built stops the list, as F1 does; the screen
     ' stays until it is closed again.
     <Test>
-    Public Sub J09_ClosingDuringTheListStopsIt()
+    Public Sub J09_InvoiceMonitorStopsItsListWhenClosed()
         Dim menu As frmMenu01 = Start()
         SaveTokui(Customer("0001", "東京商事"))
         SaveUriDen("DAT", Enumerable.Range(1, 300).Select(Function(i) Line(20241005, 1, 1, "商品", 1, 10)).ToArray())
@@ -58,7 +58,7 @@ Public Class ReportTests
             Focused(Function() frm().txtInput1),
             Keys(frm, "F3"),
             WaitFor(Function() frm().grdGrid.RowCount > 5),
-            Act(Sub() frm().Close()),
+            Keys(frm, "alt+F4"),
             Focused(Function() frm().grdGrid),
             Act(Sub() Assert.That(frm().grdGrid.RowCount, [Is].LessThan(301))),
             Keys(frm, "F1"), Focused(Function() frm().txtInput0), Keys(frm, "F1"))

@@ -124,16 +124,21 @@ Public Class MasterTests
     End Sub
 
     ' 得意先設定 F5: search, pick with Enter, the customer loads; F9 lists the found customers to Excel.
+    ' While a second search runs, F9 is hidden.
     <Test>
     Public Sub J21_CustomerLookupHandsBackRecordAndListsToExcel()
         Dim menu As frmMenu01 = Start()
-        SaveTokui(Customer("0005", "大阪物産"), Customer("0002", "京都織物"), Customer("0009", "奈良工業"))
+        SaveTokui({Customer("0005", "大阪物産"), Customer("0002", "京都織物"), Customer("0009", "奈良工業")}.Concat(Enumerable.Range(100, 300).Select(Function(i) Customer(CStr(i), "商店" & i))).ToArray())
         Dim frm As Func(Of frmMaster01) = Function() F.frmMaster01
         Dim h As Func(Of frmUTokui_h) = Function() F.frmUTokui_h
         Run(Act(Sub() menu.btnMaster01.PerformClick()),
             Focused(Function() frm().txtInput00),
             Keys(frm, "F5"),
             Keys(h, "F3"),
+            Focused(Function() h().grdGrid),
+            Act(Sub() h().btnF3.PerformClick()),
+            WaitFor(Function() h().pbrProg2.Visible),
+            Act(Sub() Assert.That(h().btnF9.Visible, [Is].False, "F9 during a search")),
             Focused(Function() h().grdGrid),
             Keys(h, "F9"),
             Answer(DialogResult.Yes),
@@ -148,17 +153,25 @@ Public Class MasterTests
         Assert.That({sheet("A5"), sheet("B5"), sheet("A6"), sheet("A7"), sheet("B7")}, [Is].EqualTo({"0002", "京都織物", "0005", "0009", "奈良工業"}))
     End Sub
 
+    ' 商品設定 F5: the same for products; while a second search runs, F9 is hidden.
     <Test>
     Public Sub J21_ProductLookupHandsBackRecordAndListsToExcel()
         Dim menu As frmMenu01 = Start()
         SaveProduct("20", "ぶどう", 300)
         SaveProduct("10", "いちご", 1234.5)
+        For i As Integer = 100 To 399
+            SaveProduct(CStr(i), "品" & i, i)
+        Next
         Dim frm As Func(Of frmMaster02) = Function() F.frmMaster02
         Dim h As Func(Of frmSyohin_h) = Function() F.frmSyohin_h
         Run(Act(Sub() menu.btnMaster02.PerformClick()),
             Focused(Function() frm().txtInput00),
             Keys(frm, "F5"),
             Keys(h, "F3"),
+            Focused(Function() h().grdGrid),
+            Act(Sub() h().btnF3.PerformClick()),
+            WaitFor(Function() h().pbrProg2.Visible),
+            Act(Sub() Assert.That(h().btnF9.Visible, [Is].False, "F9 during a search")),
             Focused(Function() h().grdGrid),
             Keys(h, "F9"),
             Answer(DialogResult.Yes),

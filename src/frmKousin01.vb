@@ -95,9 +95,10 @@ Public Class frmKousin01
         If e.KeyCode = Keys.Enter Then
             Select Case (Me.ActiveControl.Name)
                 Case "txtInput2"
-                    ' An invalid date leaves focus in the box, and F3 stays hidden until mintDate
-                    ' is set.
+                    ' An invalid date leaves focus in the box, drops the date accepted before and
+                    ' hides F3 until mintDate is set again.
                     If gintDate6(txtInput2.Text) = 0 Then
+                        mintDate = 0 : btnF3.Visible = False
                         Exit Sub
                     Else
                         txtInput2.Text = gstrDate6(gintDate6(txtInput2.Text))

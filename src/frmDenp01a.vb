@@ -43,6 +43,14 @@ Public Class frmDenp01a
         If e.KeyChar = vbCr Then e.Handled = True
     End Sub
 
+    Private Sub frmDenp01a_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' While a search runs, closing only requests a stop, as F1 does.
+        If pbrProg1.Visible Then
+            mblnStop = True
+            e.Cancel = True
+        End If
+    End Sub
+
     Private Sub frmDenp01a_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Dim strStock As String, intI As Integer
         ' The Focus call below runs mctlInput_GotFocus, which would copy a non-empty gstrCode into

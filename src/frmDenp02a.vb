@@ -100,6 +100,14 @@ Public Class frmDenp02a
         ' Releases the form's components as soon as it closes.
         Dispose()
     End Sub
+
+    Private Sub frmDenp02a_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' While a search runs, closing only requests a stop, as F1 does.
+        If pbrProg1.Visible = True Then
+            mblnStop = True
+            e.Cancel = True
+        End If
+    End Sub
     '/********************************************************************************************************/
     '/*･入力項目がフォーカスを得る時処理　　　　　　　　　　                                                    */
     '/********************************************************************************************************/

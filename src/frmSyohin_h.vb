@@ -21,6 +21,11 @@ Public Class frmSyohin_h
 
     End Sub
 
+    Private Sub frmSyohin_h_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' While a search or export runs, closing only requests a stop, as F1 does.
+        If pbrProg1.Visible Then mblnStop = True : e.Cancel = True
+    End Sub
+
     Private Sub frmSyohin_h_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' F3 and F9 act only while their buttons are visible, so the keys do nothing while a run

@@ -36,6 +36,14 @@ Public Class frmUTokui_h
         txtInput.Focus()
     End Sub
 
+    Private Sub frmUtokui_h_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' While a search or export runs, closing only requests a stop, as F1 does.
+        If pbrProg1.Visible = True Then
+            mblnStop = True
+            e.Cancel = True
+        End If
+    End Sub
+
     Private Sub frmUtokui_h_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' キー操作によってボタンイベントを呼び出す
 

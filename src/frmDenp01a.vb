@@ -125,11 +125,6 @@ Public Class frmDenp01a
 
     Private Sub mctlInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
-        Dim strControl As String
-
-        strControl = CType(sender, TextBox).Name
-
-
         '***** キーが入力されたことでブランク文字列に変更されたテキストボックスに(Resetされる前の)内容を反映させる *****
         If e.KeyCode = Keys.Enter Then
             ' Only Enter confirms an edit; leaving a field any other way lets mResetGotFocus

@@ -181,11 +181,6 @@ Public Class frmDenp02a
     '/*･入力項目でのKeyDown処理                                                                　            */
     '/********************************************************************************************************/
     Private Sub mctlInput_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        Dim strInput As String      'コントロールのname
-
-        'コントロール名を取得(今、どの項目に入力してるか調べる)
-        strInput = CType(sender, TextBox).Name
-
         'エンターキーを入力したとき
         If e.KeyCode = Keys.Enter Then
 

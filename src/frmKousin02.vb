@@ -11,8 +11,6 @@ Public Class frmKousin02
     Private mctlControl As Control, mctlInput(0) As TextBox      ' (prop given) プロジェクトフォーム名
     Private mstrChangeInput As String                           ' (prop) nul
     Private mblnChangeInput As Boolean                          ' (prop) nul
-    Private mintHelpScn As Integer                              ' help Hscrl Position
-    Private mblnStop As Boolean
     Private mintDate As Integer
 
     Private Sub frmKousin02_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -163,7 +161,7 @@ Public Class frmKousin02
         ' 　　   　      ：
         ' --------------------------------------------------
         Dim intCnt As Integer, lngCnt As Integer, dblKingaku As Double
-        Dim strCode As String, blnFlg As Boolean
+        Dim blnFlg As Boolean
         Dim intTmpIdx As Integer
         Dim intDCnt As Integer
 
@@ -307,7 +305,6 @@ Public Class frmKousin02
         If LOF(1) / Len(gudtUriDen) > 0 Then
             pbrProg3.Maximum = LOF(1) / Len(gudtUriDen)
             lngCnt = 0
-            strCode = ""
             Do Until lngCnt = LOF(1) / Len(gudtUriDen)
                 pbrProg3.Value = lngCnt
                 lngCnt = lngCnt + 1

@@ -97,7 +97,6 @@ Public Class frmMonita01
     End Sub
 
     Private Sub mctlInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        Dim strName As String = CType(sender, TextBox).Name
         If e.KeyCode = Keys.Enter Then
             ' Only a value accepted below is kept; a refused one is restored on leaving the box.
             mblnChangeInput = False
@@ -194,25 +193,15 @@ Public Class frmMonita01
         Dim dblZeiKomi As Double
         Dim dblZei As Double
         Dim dblZei1 As Double
-        Dim dblZei2 As Double
         Dim dblZei10 As Double
         Dim dblZei8 As Double
         Dim dblTotal As Double
         Dim lngRec As Integer
         Dim lngRow As Integer
-        Dim lngTokui As Integer
-        Dim lngDate As Integer
         Dim intIndex As Integer
 
-        Dim dblNebiki As Double
         Dim blnZeikomi As Boolean
         Dim bln As Boolean
-
-        Dim dblUboxNiSuryo As Double
-        Dim dblUchoKgNiSuryo As Double
-        Dim dblUguraNiSuryo As Double
-
-        Dim dblFusokuNiSuryo As Double
 
         Me.mblnStop = False
         Me.grdGrid.Enabled = True
@@ -262,7 +251,6 @@ Public Class frmMonita01
             dblZei = 0
             dblZei8 = 0
             dblZei1 = 0
-            dblZei2 = 0
             Me.pbrProg0.Maximum = LOF(4) / Len(gudtUriDen)
 
             lngRec = 0

@@ -13,7 +13,6 @@ Public Class frmMonita02
     Private mintDate2 As Integer                '終了日付
     Private mdblKuri As Double
     Private mdblTaxKin As Double
-    Private mdblTax As Double
 
 
     Private Sub frmMonita02_Load(sender As Object, e As System.EventArgs) Handles Me.Load
@@ -81,7 +80,6 @@ Public Class frmMonita02
 
     Private Sub mctlInput_GotFocus(sender As Object, e As System.EventArgs)
 
-        Dim wintI As Integer
         Dim wstrItem As String
         Call mResetGotFocus(sender, e)
 
@@ -137,9 +135,6 @@ Public Class frmMonita02
     End Sub
     Private Sub mctlInput_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
         '---------------------》》　修正
-        Dim wstrControl As String
-        Dim wintI As Integer
-        wstrControl = CType(sender, TextBox).Name
 
         If e.KeyCode = Keys.Enter Then
 
@@ -237,8 +232,6 @@ Public Class frmMonita02
     End Sub
 
     Private Sub frmMonita02_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim wintI As Integer
-        Dim wintColI As Integer
         If e.KeyCode = Keys.F1 Then
             '中止
             Call btnF1_Click(sender, e)       '終了
@@ -288,12 +281,8 @@ Public Class frmMonita02
         Dim ws1 As String
         Dim wdblVal As Double
         Dim wintRecCnt As Integer
-        Dim wintPos As Integer
-        Dim wintWkSize As Integer
         Dim wintTarget As Integer
         Dim wintGyo As Integer
-        Dim wintTaxGyo As Integer
-        Dim wintTaxFlg As Integer
 
         mblnStop = False
         mdblKuri = 0
@@ -575,9 +564,7 @@ TEKIYOU_ERR:
 
     Private Function mblnSyuKei001(ByVal intProg As Integer) As Boolean
         Dim wintI As Integer
-        Dim wintPos As Integer
         Dim wdblVal As Double
-        Dim wintWkSize As Integer
         Dim wblnErrFlg As Boolean
         Dim wintCnt As Integer
 

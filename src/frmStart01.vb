@@ -10,11 +10,9 @@ Public Class frmStart01
         ReDim gdblTmp(gcintStrucTempIndex)
 
         '/*====================================================*/
-        Dim strTemp As String
         Dim strAppPath As String
         '/*====================================================*/
 
-        strTemp = ""
         strAppPath = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location())
 
         ' GetDirectoryName keeps a trailing backslash only for a drive root, so add one otherwise

@@ -14,8 +14,6 @@ Partial Public Class frmDenp02
         mstrSuji = ""
     End Sub
     '
-    'Funktion SaveDenpyoData
-    '
     '伝票入力した後のデータをファイルに保存する
     Private Sub mSaveDenpyoData()
 
@@ -68,8 +66,6 @@ Partial Public Class frmDenp02
         ' With no arguments, FileClose closes every file opened with FileOpen.
         FileClose()
     End Sub
-    '
-    'Funktion KingakuKei
     '
     ' 機能：金額合計処理
     ' 戻値：なし

@@ -236,11 +236,11 @@ Public Class frmExcel01
     '   備考        ：なし
     Private Sub btnF3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF3.Click
         Dim xlApp As Excel.Application, xlBook As Excel.Workbook
-        Dim xlAppodf As Excel.Application, xlBookodf As Excel.Workbook, xlSheetodf As Excel.Worksheet
+        Dim xlApp2 As Excel.Application, xlBook2 As Excel.Workbook, xlSheet2 As Excel.Worksheet
         Dim xlSheet As Excel.Worksheet, olApp As OutLook._Application
         Dim olMail As OutLook._MailItem
         Dim strSheet As String, strSheet2 As String, strKariSheet As String, strKariSheet2 As String, strErr As String
-        Dim strPDFname As String, strPDFname2 As String, sngTMP As Double
+        Dim strPDFname As String, strPDFname2 As String, dblTmp As Double
         Dim intLp As Integer, intFile As Integer, intRec As Integer, intPage As Integer
         Dim dblTotal As Double, dblKin2 As Double, dblKin3 As Double, dblSyo As Double, strWork As String
         Dim blnNext As Boolean
@@ -564,7 +564,7 @@ Public Class frmExcel01
                         xlApp.ScreenUpdating = False
                     Else
                         ' The PDF and mail modes use two workbooks in two Excel instances: a cover
-                        ' sheet in xlApp and a detail list with a running balance in xlAppodf.
+                        ' sheet in xlApp and a detail list with a running balance in xlApp2.
                         strSheet = gstrMfd & "PDF請求書表紙Tmp.xlsx"
                         strKariSheet = gstrExcelDrv & "請求書表紙.xlsx"
                         FileCopy(strSheet, strKariSheet)         ' ファイルコピー
@@ -581,13 +581,13 @@ Public Class frmExcel01
                         FileCopy(strSheet2, strKariSheet2)         ' ファイルコピー
                         'pdf出力
                         '
-                        xlAppodf = CreateObject("Excel.Application")
-                        xlBookodf = xlAppodf.Workbooks.Open(strKariSheet2)   ' ブック
-                        xlSheetodf = xlBookodf.Worksheets(1)           ' シート
+                        xlApp2 = CreateObject("Excel.Application")
+                        xlBook2 = xlApp2.Workbooks.Open(strKariSheet2)   ' ブック
+                        xlSheet2 = xlBook2.Worksheets(1)           ' シート
                         strErr = "PDF保存先フォルダを確認してください。"
-                        xlAppodf.EnableEvents = False
-                        xlAppodf.Calculation = Excel.XlCalculation.xlCalculationManual
-                        xlAppodf.ScreenUpdating = False
+                        xlApp2.EnableEvents = False
+                        xlApp2.Calculation = Excel.XlCalculation.xlCalculationManual
+                        xlApp2.ScreenUpdating = False
                     End If
                     ' intPage is 1 here, so this is the first worksheet. A leading apostrophe
                     ' makes Excel store the value as text, so names, codes and numbers made of
@@ -611,7 +611,7 @@ Public Class frmExcel01
                     xlSheet.Range("B6").Value = "'" & Trim(gudtUTokui.strName) & "  様"
                     xlSheet.Range("B8").Value = "'" & Trim(gudtSettei.strInboisu)
                     '
-                    sngTMP = gudtUTokui.dblKin1   ' 前回御請求額
+                    dblTmp = gudtUTokui.dblKin1   ' 前回御請求額
                     ' The "###,###" format prints zero as an empty cell. The invoice total uses
                     ' "###,##0" so that a zero total still shows 0.
                     xlSheet.Range("B12").Value = Format(gudtUTokui.dblKin1, "###,###")
@@ -677,11 +677,11 @@ Public Class frmExcel01
                         xlBook.ExportAsFixedFormat(Excel.XlFixedFormatType.xlTypePDF, strPDFname)
                         '
                         ' 明細データの出力
-                        xlSheetodf.Range("A2").Value = "'" & Trim(gudtUTokui.strName) & "  様"
-                        xlSheetodf.Range("F2").Value = "'" & Trim(gudtSettei.strNa)
-                        xlSheetodf.Range("B5").Value = "'" & "前回御請求額"
-                        gudtUTokui.dblKin1 = sngTMP
-                        xlSheetodf.Range("F5").Value = Format(gudtUTokui.dblKin1, "###,##0")
+                        xlSheet2.Range("A2").Value = "'" & Trim(gudtUTokui.strName) & "  様"
+                        xlSheet2.Range("F2").Value = "'" & Trim(gudtSettei.strNa)
+                        xlSheet2.Range("B5").Value = "'" & "前回御請求額"
+                        gudtUTokui.dblKin1 = dblTmp
+                        xlSheet2.Range("F5").Value = Format(gudtUTokui.dblKin1, "###,##0")
                         intLine = 5
                     End If
                     '
@@ -740,27 +740,27 @@ Public Class frmExcel01
                                         Call mPriNewPage(intLine, intPage, xlBook, xlSheet)
                                     End If
                                 Else                                                         ' PDF出力
-                                    xlSheetodf.Range("A" & intLine).Value = "'" & strWork
+                                    xlSheet2.Range("A" & intLine).Value = "'" & strWork
                                     If gudtUriDen.intSyo < 0 Then
-                                        xlSheetodf.Range("B" & intLine).Value = "'" & Trim(gudtUriDen.strTeki)
-                                        xlSheetodf.Range("D" & intLine).Value = "御入金"
-                                        xlSheetodf.Range("E" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,##0")
+                                        xlSheet2.Range("B" & intLine).Value = "'" & Trim(gudtUriDen.strTeki)
+                                        xlSheet2.Range("D" & intLine).Value = "御入金"
+                                        xlSheet2.Range("E" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,##0")
                                         ' The PDF detail keeps a running balance in column F. It
                                         ' starts from the previous balance, subtracts payments and
                                         ' adds sales, and the tax lines below bring it to the
                                         ' invoice total.
                                         gudtUTokui.dblKin1 = gudtUTokui.dblKin1 - gudtUriDen.dblUtanka  '前回金額の計算 Ver1.07 2013/1/7 
                                     Else
-                                        xlSheetodf.Range("B" & intLine).Value = "'" & Trim(gudtUriDen.strTeki)
+                                        xlSheet2.Range("B" & intLine).Value = "'" & Trim(gudtUriDen.strTeki)
                                         If gudtUriDen.sngSuryo = Fix(gudtUriDen.sngSuryo) Then
-                                            xlSheetodf.Range("C" & intLine).Value = Format(gudtUriDen.sngSuryo, "###,###")
+                                            xlSheet2.Range("C" & intLine).Value = Format(gudtUriDen.sngSuryo, "###,###")
                                         Else
-                                            xlSheetodf.Range("C" & intLine).Value = Format(gudtUriDen.sngSuryo, "###,##0.0")
+                                            xlSheet2.Range("C" & intLine).Value = Format(gudtUriDen.sngSuryo, "###,##0.0")
                                         End If
                                         If gudtUriDen.dblUtanka = Fix(gudtUriDen.dblUtanka) Then
-                                            xlSheetodf.Range("D" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,###")
+                                            xlSheet2.Range("D" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,###")
                                         Else
-                                            xlSheetodf.Range("D" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,##0.0")
+                                            xlSheet2.Range("D" & intLine).Value = Format(gudtUriDen.dblUtanka, "###,##0.0")
                                         End If
                                         If gudtUriDen.sngSuryo * gudtUriDen.dblUtanka < 0 Then
                                             dblKin2 = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka - gudtSettei.srtHasu / 10 - 0.009)
@@ -768,10 +768,10 @@ Public Class frmExcel01
                                             dblKin2 = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka + gudtSettei.srtHasu / 10 + 0.009)
                                         End If
                                         '
-                                        xlSheetodf.Range("E" & intLine).Value = Format(dblKin2, "###,###")
+                                        xlSheet2.Range("E" & intLine).Value = Format(dblKin2, "###,###")
                                         gudtUTokui.dblKin1 = gudtUTokui.dblKin1 + dblKin2
                                     End If
-                                    xlSheetodf.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
+                                    xlSheet2.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
                                 End If
                             End If
                         End If
@@ -865,55 +865,55 @@ Public Class frmExcel01
                     Else
                         If gdblTmp(2) <> 0 Then
                             intLine = intLine + 1
-                            xlSheetodf.Range("B" & intLine).Value = "'外税消費税" & Trim(gudtSettei.sngTax) & "%(対象金額" & Format(gdblTmp(2), "###,###") & ")"
-                            xlSheetodf.Range("E" & intLine).Value = Format(gdblTmp(7), "###,###")
+                            xlSheet2.Range("B" & intLine).Value = "'外税消費税" & Trim(gudtSettei.sngTax) & "%(対象金額" & Format(gdblTmp(2), "###,###") & ")"
+                            xlSheet2.Range("E" & intLine).Value = Format(gdblTmp(7), "###,###")
                             gudtUTokui.dblKin1 = gudtUTokui.dblKin1 + gdblTmp(7)      '前回金額の計算 Ver1.07 2013/1/7 消費税１０％用
-                            xlSheetodf.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
+                            xlSheet2.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
                         End If
                         If gdblTmp(3) <> 0 Then
                             intLine = intLine + 1
-                            xlSheetodf.Range("B" & intLine).Value = "'外税消費税 8%(対象金額" & Format(gdblTmp(3), "###,###") & ")"
-                            xlSheetodf.Range("E" & intLine).Value = Format(gdblTmp(8), "###,###")
+                            xlSheet2.Range("B" & intLine).Value = "'外税消費税 8%(対象金額" & Format(gdblTmp(3), "###,###") & ")"
+                            xlSheet2.Range("E" & intLine).Value = Format(gdblTmp(8), "###,###")
                             gudtUTokui.dblKin1 = gudtUTokui.dblKin1 + gdblTmp(8)      '前回金額の計算 Ver1.07 2013/1/7 軽減消費税用
-                            xlSheetodf.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
+                            xlSheet2.Range("F" & intLine).Value = Format(gudtUTokui.dblKin1, "###,##0")
                         End If
                         If gdblTmp(4) <> 0 Then
                             intLine = intLine + 1
-                            xlSheetodf.Range("B" & intLine).Value = "'税込売上額" & gudtSettei.sngTax & "%（対象金額" & Format(gdblTmp(4), "###,###") & ")"
+                            xlSheet2.Range("B" & intLine).Value = "'税込売上額" & gudtSettei.sngTax & "%（対象金額" & Format(gdblTmp(4), "###,###") & ")"
                             If gdblTmp(4) < 0 Then
                                 dblKin2 = Fix(gdblTmp(4) * gudtSettei.sngTax / (gudtSettei.sngTax + 100) - gudtSettei.srtHasu / 10 - 0.009)
                             Else
                                 dblKin2 = Fix(gdblTmp(4) * gudtSettei.sngTax / (gudtSettei.sngTax + 100) + gudtSettei.srtHasu / 10 + 0.009)
                             End If
                             If dblKin2 = 0 Then
-                                xlSheetodf.Range("E" & intLine).Value = ""
+                                xlSheet2.Range("E" & intLine).Value = ""
                             Else
-                                xlSheetodf.Range("E" & intLine).Value = "'(税" & Format(dblKin2, "###,###") & ")"
+                                xlSheet2.Range("E" & intLine).Value = "'(税" & Format(dblKin2, "###,###") & ")"
                             End If
                         End If
                         If gdblTmp(5) <> 0 Then
                             intLine = intLine + 1
-                            xlSheetodf.Range("B" & intLine).Value = "'税込売上額8%（対象金額" & Format(gdblTmp(5), "###,###") & ")"
+                            xlSheet2.Range("B" & intLine).Value = "'税込売上額8%（対象金額" & Format(gdblTmp(5), "###,###") & ")"
                             If gdblTmp(5) < 0 Then
                                 dblKin2 = Fix(gdblTmp(5) * 8 / 108 - gudtSettei.srtHasu / 10 - 0.009)
                             Else
                                 dblKin2 = Fix(gdblTmp(5) * 8 / 108 + gudtSettei.srtHasu / 10 + 0.009)
                             End If
                             If dblKin2 = 0 Then
-                                xlSheetodf.Range("E" & intLine).Value = ""
+                                xlSheet2.Range("E" & intLine).Value = ""
                             Else
-                                xlSheetodf.Range("E" & intLine).Value = "'(税" & Format(dblKin2, "###,###") & ")"
+                                xlSheet2.Range("E" & intLine).Value = "'(税" & Format(dblKin2, "###,###") & ")"
                             End If
                         End If
                         If gdblTmp(6) <> 0 Then
                             intLine = intLine + 1
-                            xlSheetodf.Range("B" & intLine).Value = "'立替等"
-                            xlSheetodf.Range("E" & intLine).Value = Format(gdblTmp(6), "###,###")
+                            xlSheet2.Range("B" & intLine).Value = "'立替等"
+                            xlSheet2.Range("E" & intLine).Value = Format(gdblTmp(6), "###,###")
                         End If
 
                         ' The borders run from header row 4 down to the last detail or tax row.
-                        xlSheetodf.Range("A4" & ":" & "F" & intLine).Select()
-                        With xlAppodf.Selection
+                        xlSheet2.Range("A4" & ":" & "F" & intLine).Select()
+                        With xlApp2.Selection
                             .Borders(gcxlEdgeLeft).Weight = gcxlThin
                             .Borders(gcxlEdgeTop).Weight = gcxlThin
                             .Borders(gcxlEdgeBottom).Weight = gcxlThin
@@ -922,14 +922,14 @@ Public Class frmExcel01
                             .Borders(gcxlInsideHorizontal).Weight = gcxlHairline
                         End With
                         intLine = intLine + 1
-                        xlSheetodf.Range("B" & intLine).Value = "*の付いている品名は軽減税率対象商品です。"
+                        xlSheet2.Range("B" & intLine).Value = "*の付いている品名は軽減税率対象商品です。"
                         intLine = intLine + 2
-                        xlSheetodf.Range("B" & intLine).Value = "【御請求金額：" & Format(gudtUTokui.dblKin1, "###,##0円") & "】"
+                        xlSheet2.Range("B" & intLine).Value = "【御請求金額：" & Format(gudtUTokui.dblKin1, "###,##0円") & "】"
                         intLine = intLine + 2
-                        xlSheetodf.Range("B" & intLine).Value = Trim(gudtSettei.strGinko)
+                        xlSheet2.Range("B" & intLine).Value = Trim(gudtSettei.strGinko)
                         '請求分明細データの出力
                         strPDFname2 = Trim(lblPDF.Text) & "\" & Trim(gudtUTokui.strName) & "(" & txtInput2.Text & "請求分明細).pdf"
-                        xlBookodf.ExportAsFixedFormat(Excel.XlFixedFormatType.xlTypePDF, strPDFname2)
+                        xlBook2.ExportAsFixedFormat(Excel.XlFixedFormatType.xlTypePDF, strPDFname2)
 
                         '請求書PDF版をメールに添付し、メールソフトに送信
                         If RdoMail.Checked = True Then
@@ -959,7 +959,7 @@ Public Class frmExcel01
                         End If
                         '
                         '以下明細行削除
-                        xlSheetodf.Range("5" & ":" & intLine).Delete()
+                        xlSheet2.Range("5" & ":" & intLine).Delete()
                     End If
                     ' DisplayAlerts is off so that Close and Quit do not stop on a save prompt.
                     xlApp.DisplayAlerts = False
@@ -970,12 +970,12 @@ Public Class frmExcel01
                     xlSheet = Nothing
                     '
                     If rdoPrint.Checked = False Then
-                        xlAppodf.DisplayAlerts = False
-                        xlBookodf.Close()
-                        xlAppodf.Application.Quit()
-                        xlAppodf = Nothing
-                        xlBookodf = Nothing
-                        xlSheetodf = Nothing
+                        xlApp2.DisplayAlerts = False
+                        xlBook2.Close()
+                        xlApp2.Application.Quit()
+                        xlApp2 = Nothing
+                        xlBook2 = Nothing
+                        xlSheet2 = Nothing
                     End If
                 End If
             Loop
@@ -1008,13 +1008,13 @@ altErr:
             xlBook = Nothing
             xlSheet = Nothing
             xlApp = Nothing
-            If xlBookodf IsNot Nothing Then
-                xlAppodf.DisplayAlerts = False
-                xlBookodf.Close()
-                xlAppodf.Application.Quit()
-                xlAppodf = Nothing
-                xlBookodf = Nothing
-                xlSheetodf = Nothing
+            If xlBook2 IsNot Nothing Then
+                xlApp2.DisplayAlerts = False
+                xlBook2.Close()
+                xlApp2.Application.Quit()
+                xlApp2 = Nothing
+                xlBook2 = Nothing
+                xlSheet2 = Nothing
             End If
         End If
         pbrProg0.Visible = False

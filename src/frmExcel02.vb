@@ -254,8 +254,7 @@ Public Class frmExcel02
         Dim intCount As Integer
         Dim blnFlg As Boolean
         Dim dblDrCr As Double
-        Dim strShee As String
-        Dim intSyokei As Double
+        Dim dblSyokei As Double
         Dim strRow As String
 
         For intCnt1 = 0 To 4
@@ -556,7 +555,7 @@ Public Class frmExcel02
                         End If
                     End If
                     '消費税合計
-                    intSyokei = gdblTmp(7) + gdblTmp(8) + gdblTmp(9)
+                    dblSyokei = gdblTmp(7) + gdblTmp(8) + gdblTmp(9)
 
                     intRec3 = intRec3 + 1
                     xlSheet.Range("A" & CStr(intRec3)).Value = "'" & Trim(gudtUTokui.strCode)       '得意先C
@@ -568,12 +567,11 @@ Public Class frmExcel02
                     xlSheet.Range("E" & CStr(intRec3)).Value = Format(gudtUTokui.dblKin1 - gdblTmp(1), "###,###")     '消費税
                     xlSheet.Range("F" & CStr(intRec3)).Value = Format(gdblTmp(2) + gdblTmp(3) + gdblTmp(4) + gdblTmp(5) + gdblTmp(6), "###,###")   '今回請求額
 
-                    xlSheet.Range("G" & CStr(intRec3)).Value = Format(intSyokei, "###,###")        '消費税計
+                    xlSheet.Range("G" & CStr(intRec3)).Value = Format(dblSyokei, "###,###")        '消費税計
 
                     ' Billing total = C − D + F + G, that is, the previous balance less
                     ' gdblTmp(1), plus all sales buckets and the tax.
-                    strShee = Format(gudtUTokui.dblKin1 - gdblTmp(1) + gdblTmp(2) + gdblTmp(3) + gdblTmp(4) + gdblTmp(5) + gdblTmp(6) + intSyokei, "###,##0")
-                    xlSheet.Range("H" & CStr(intRec3)).Value = strShee                                                                              '請求額合計
+                    xlSheet.Range("H" & CStr(intRec3)).Value = Format(gudtUTokui.dblKin1 - gdblTmp(1) + gdblTmp(2) + gdblTmp(3) + gdblTmp(4) + gdblTmp(5) + gdblTmp(6) + dblSyokei, "###,##0")     '請求額合計
                     xlSheet.Range("J" & CStr(intRec3)).Value = Format(gdblTmp(2), "###,###")                    '残-売
                     xlSheet.Range("K" & CStr(intRec3)).Value = Format(gdblTmp(7) + gdblTmp(9), "###,###")                '消費税
                     xlSheet.Range("L" & CStr(intRec3)).Value = Format(gdblTmp(3), "###,###")                    '残*売

@@ -672,7 +672,7 @@ Err_Renamed:
     '   売上サブルーチン（売上取得／売上入金を出力）                                        *
     '***************************************************************************************
     Private Function mblnSyuKei001(ByVal intProg As Integer) As Boolean
-        Dim dblTeki As Double
+        Dim dblKingaku As Double
         Dim dblHasu As Double
         Dim intIndex As Integer
         Dim intInd As Integer
@@ -709,9 +709,9 @@ Err_Renamed:
                             ' srtHasu/10 is added to its size, then Fix truncates, and the 0.009
                             ' absorbs floating error. With srtHasu 5, 2.5 x 101 = 252.5 becomes
                             ' Fix(253.009) = 253, and -252.5 becomes -253.
-                            dblTeki = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka - (gudtSettei.srtHasu / 10) - 0.009)
+                            dblKingaku = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka - (gudtSettei.srtHasu / 10) - 0.009)
                         Else
-                            dblTeki = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka + (gudtSettei.srtHasu / 10) + 0.009)
+                            dblKingaku = Fix(gudtUriDen.sngSuryo * gudtUriDen.dblUtanka + (gudtSettei.srtHasu / 10) + 0.009)
                         End If
 
 
@@ -723,7 +723,7 @@ Err_Renamed:
                             If gudtUriDen.intSyo < 0 Then
                                 gdblTmp(8) = gdblTmp(8) - gudtUriDen.dblUtanka
                             Else
-                                gdblTmp(8) = gdblTmp(8) + dblTeki
+                                gdblTmp(8) = gdblTmp(8) + dblKingaku
                             End If
                             '--------------------------------------------------------------------------------------------------
                         Else
@@ -734,20 +734,20 @@ Err_Renamed:
                                 gdblTmp(1) = gdblTmp(1) + gudtUriDen.dblUtanka
                             Else
                                 '(1).内税の集計 --->(今は輸送費等の内税分は考慮していない)
-                                If dblTeki < 0 Then
-                                    ' This is the tax included in the amount: dblTeki x sngTax /
+                                If dblKingaku < 0 Then
+                                    ' This is the tax included in the amount: dblKingaku x sngTax /
                                     ' (sngTax + 100), rounded the same way. With sngTax 10 and
                                     ' srtHasu 0, 1100 gives Fix(100.009) = 100.
-                                    dblHasu = Fix((dblTeki * gudtSettei.sngTax / (gudtSettei.sngTax + 100)) - (gudtSettei.srtHasu / 10) - 0.009)
+                                    dblHasu = Fix((dblKingaku * gudtSettei.sngTax / (gudtSettei.sngTax + 100)) - (gudtSettei.srtHasu / 10) - 0.009)
                                 Else
-                                    dblHasu = Fix((dblTeki * gudtSettei.sngTax / (gudtSettei.sngTax + 100)) + (gudtSettei.srtHasu / 10) + 0.009)
+                                    dblHasu = Fix((dblKingaku * gudtSettei.sngTax / (gudtSettei.sngTax + 100)) + (gudtSettei.srtHasu / 10) + 0.009)
                                 End If
 
                                 blnChk = False
                                 'システムにより作成した税込の行
                                 If Microsoft.VisualBasic.Left(gudtUriDen.strTeki, 2) = "税込" Then
                                     '消費税をシステムにより戻すため内税に保存
-                                    gdblTmp(3) = gdblTmp(3) + dblTeki
+                                    gdblTmp(3) = gdblTmp(3) + dblKingaku
                                     blnChk = True
                                     'システムにより作成した税込の行
                                     gdblTmp(7) = gdblTmp(7) + dblHasu
@@ -756,12 +756,12 @@ Err_Renamed:
                                 '消費税の行（内税計算入力処理により作成した消費税の行）
                                 If Microsoft.VisualBasic.Left(gudtUriDen.strTeki, 3) = "消費税" Then
                                     '消費税からのコントロールをしない
-                                    gdblTmp(5) = gdblTmp(5) + dblTeki
+                                    gdblTmp(5) = gdblTmp(5) + dblKingaku
                                     blnChk = True
                                 End If
 
                                 If blnChk = False Then
-                                    gdblTmp(2) = gdblTmp(2) + dblTeki                                       '売上額
+                                    gdblTmp(2) = gdblTmp(2) + dblKingaku                                       '売上額
                                     gdblTmp(9) = gdblTmp(9) + dblHasu
                                 End If
                             End If

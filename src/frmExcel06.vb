@@ -59,7 +59,7 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         End If
 		Call mResetGotFocus(sender, e)
 		'次の数字入力へ
-        Dim strField As Integer = CInt(Val(VB.Right(Me.ActiveControl.Name, 1)))
+        Dim intField As Integer = CInt(Val(VB.Right(Me.ActiveControl.Name, 1)))
         If CType(sender, TextBox).Name = "txtInput0" Then
             Me.lblHelpMsg.Text = "得意先開始範囲を得意先コードで指定して下さい。"
             mintHelpScn = 1
@@ -76,7 +76,7 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
             mintHelpScn = 4
         End If
 		' Lookup (F5) is offered only for the two customer fields and the payment type field.
-		If strField = 0 Or strField = 1 Or strField = 4 Then
+		If intField = 0 Or intField = 1 Or intField = 4 Then
             Me.btnF5.Visible = True
         Else
             Me.btnF5.Visible = False
@@ -88,7 +88,7 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Else
             Me.btnF3.Visible = False
 		End If
-		mctlInput(strField).SelectAll()
+		mctlInput(intField).SelectAll()
 	End Sub
 	'移動キー制御
 	Private Sub mctlInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)

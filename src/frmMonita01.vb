@@ -13,7 +13,7 @@ Public Class frmMonita01
 
     Private Sub frmMonita01_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim intIndex As Integer
-        Dim Bpath As String
+        Dim strDate As String
         For intIndex = 0 To 1
             mctlInput(intIndex) = New TextBox
         Next
@@ -35,8 +35,8 @@ Public Class frmMonita01
 
         ' mintDate is set at load, so F3 can run on today's date without Enter being pressed in
         ' the date box.
-        Bpath = Format(Date.Today, "yyyyMMdd")
-        Me.txtInput1.Text = gstrDate6(CInt(Bpath))
+        strDate = Format(Date.Today, "yyyyMMdd")
+        Me.txtInput1.Text = gstrDate6(CInt(strDate))
         mintDate = gintDate6(Me.txtInput1.Text)
     End Sub
 

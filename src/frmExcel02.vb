@@ -301,7 +301,7 @@ Public Class frmExcel02
         xlApp.EnableEvents = False
         ' Calculation, events and screen updating are switched off for the writes and restored at
         ' 919 before saving.
-        xlApp.Calculation = -4135
+        xlApp.Calculation = Excel.XlCalculation.xlCalculationManual
         xlApp.ScreenUpdating = False
         xlSheet.Select()
 
@@ -627,7 +627,7 @@ Public Class frmExcel02
         xlSheet.Select()
         xlSheet.Range("A4").Select()
         xlApp.EnableEvents = True
-        xlApp.Calculation = -4105
+        xlApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
         xlApp.ScreenUpdating = True
         xlBook.Save()
 

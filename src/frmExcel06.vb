@@ -27,8 +27,8 @@ Private Sub frmExcel06_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         mctlInput(3) = Me.txtInput3
         mctlInput(4) = Me.txtInput4
         For i = 0 To 4
-            AddHandler CType(mctlInput(i), Windows.Forms.TextBox).GotFocus, AddressOf mctlInput_GotFocus
-            AddHandler CType(mctlInput(i), Windows.Forms.TextBox).KeyDown, AddressOf mctlInput_KeyDown
+            AddHandler mctlInput(i).GotFocus, AddressOf mctlInput_GotFocus
+            AddHandler mctlInput(i).KeyDown, AddressOf mctlInput_KeyDown
         Next i
     End Sub
     Private Sub frmExcel06_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed

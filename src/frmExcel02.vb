@@ -236,7 +236,7 @@ Public Class frmExcel02
     End Sub
 
     Private Sub btnF3_Click(sender As Object, e As System.EventArgs) Handles btnF3.Click
-        On Error GoTo cmmPrint_Click_Err
+        On Error GoTo btnF3_Click_Err
         ' The date box shows the date confirmed with Enter, which the run uses.
         txtInput2.Text = gstrDate6(mintDate)
 
@@ -426,7 +426,7 @@ Public Class frmExcel02
                 ' files, the workbook and Excel.
                 If mblnStop = True Then
                     strMsg = "処理を中断しました。"
-                    GoTo cmmPrint_Click_Err
+                    GoTo btnF3_Click_Err
                 End If
 
             Loop
@@ -496,7 +496,7 @@ Public Class frmExcel02
                 If mblnStop = True Then
                     strMsg = "処理を中断しました。"
 
-                    GoTo cmmPrint_Click_Err
+                    GoTo btnF3_Click_Err
                 End If
             Loop
         End If
@@ -582,7 +582,7 @@ Public Class frmExcel02
                     My.Application.DoEvents()
                     If mblnStop = True Then
                         strMsg = "処理を中断しました。"
-                        GoTo cmmPrint_Click_Err
+                        GoTo btnF3_Click_Err
                     End If
                 End If
             Loop
@@ -652,7 +652,7 @@ Public Class frmExcel02
         txtInput0.Focus()
         Exit Sub
 
-cmmPrint_Click_Err:
+btnF3_Click_Err:
         FileClose()
         MsgBox(strMsg, MsgBoxStyle.Critical)
         If strMsg <> "既にＥＸＣＥＬが起動しています。" Then

@@ -260,7 +260,7 @@ Public Class frmExcel04
     '****  Description : 実行ボタンイベント                      
     '***************************************************************************************
     Private Sub btnF3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF3.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo btnF3_Click_Err
 
         Dim strMsg As String                                                                        '処理メッセージ
         Dim intInd As Integer
@@ -370,7 +370,7 @@ Public Class frmExcel04
         FileOpen(4, gDbUriDen & "NEN", OpenMode.Random, , , Len(gudtUriDen))                    '年売上テーブルをオープン[読込]
         FileOpen(5, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))                    '年入金テーブルをオープン[読込]
         '############################################################################################################################
-        If mblnSyuKei001(0) = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed
+        If mblnSyuKei001(0) = True Then strMsg = "処理を中断しました。" : GoTo btnF3_Click_Err
         '############################################################################################################################
         FileClose()
 
@@ -383,7 +383,7 @@ Public Class frmExcel04
         FileOpen(4, gDbUriDen & "DAT", OpenMode.Random, , , Len(gudtUriDen))                    '本年度売上テーブルをオープン[読込]
         FileOpen(5, gDbUriDen & "KEI", OpenMode.Random, , , Len(gudtDenkei))                    '本年度入金テーブルをオープン[読込]
         '############################################################################################################################
-        If mblnSyuKei001(1) = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed
+        If mblnSyuKei001(1) = True Then strMsg = "処理を中断しました。" : GoTo btnF3_Click_Err
         '############################################################################################################################
         FileClose()
 
@@ -456,7 +456,7 @@ Public Class frmExcel04
                 End If
                 '-----------------------------------------------------------------------------------------------------------------------
                 My.Application.DoEvents()
-                If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed
+                If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo btnF3_Click_Err
                 If intRecode = LOF(1) / Len(gudtTemp) Then Exit Do
             Loop
         End If
@@ -580,7 +580,7 @@ Public Class frmExcel04
                             End If
 
                             My.Application.DoEvents()
-                            If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed
+                            If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo btnF3_Click_Err
                         End If
                     Loop
                     'ヘッダー行の枠
@@ -605,7 +605,7 @@ Public Class frmExcel04
 
                 '-----------------------------------------------------------------------------------------------------------------------
                 My.Application.DoEvents()
-                If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo Err_Renamed
+                If mblnStop = True Then strMsg = "処理を中断しました。" : GoTo btnF3_Click_Err
 
                 If intRecode = gintSortKensu Then Exit Do
 
@@ -637,7 +637,7 @@ Public Class frmExcel04
 
         Exit Sub
 
-Err_Renamed:
+btnF3_Click_Err:
 
         '仮ファイルのクローズ
         Call FileClose()

@@ -143,14 +143,14 @@ Module modDbRead
         ' The code is used directly as the record number, with no search; text that Val reads as 0
         ' gives 0.
         intRec = Val(strCode)
-        If intRec < 1 Or intRec > 10 Then GoTo gintKubun_Exit
+        If intRec < 1 Or intRec > 10 Then GoTo gintNkubun_Exit
         ''ファイルオープン
         FileOpen(15, gDbNKubun, OpenMode.Random, , , Len(gudtKubun))
         FileGet(15, gudtKubun, intRec)
         ''ファイルクローズ
         FileClose(15)
         gintNkubun = intRec
-gintKubun_Exit:
+gintNkubun_Exit:
         Exit Function
     End Function
 

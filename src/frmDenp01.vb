@@ -852,7 +852,7 @@ Public Class frmDenp01
         Dim intPoint As Integer                 '小数点がある場合の位置
 
         '-- 消去キー入力時      (BackSpace キーは ASCII コード 8 を返します。)
-        If e.KeyChar = Chr(27) Or e.KeyChar = Chr(8) Then
+        If e.KeyChar = Chr(Keys.Escape) Or e.KeyChar = Chr(Keys.Back) Then
             ' Escape and Backspace clear the whole entry, not one character.
             Me.ActiveControl.Text = ""
             mstrSuji = ""               'ワーク初期化
@@ -1041,7 +1041,7 @@ Public Class frmDenp01
     Private Sub frmDenp01_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview runs this before the focused box, so the Enter character is consumed and only
         ' the KeyDown handlers act on Enter.
-        If e.KeyChar = Chr(13) Then e.Handled = True    'Enterキーをstopする
+        If e.KeyChar = Chr(Keys.Enter) Then e.Handled = True    'Enterキーをstopする
     End Sub
     '************************************************************************************
     'プロシージャ名 : 登録ボタン click

@@ -591,7 +591,7 @@ Partial Public Class frmDenp02
     Private Sub mctlSuji_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
 
         ' Escape (27) and Backspace (8) clear the whole amount, not one character.
-        If e.KeyChar = Chr(27) Or e.KeyChar = Chr(8) Then
+        If e.KeyChar = Chr(Keys.Escape) Or e.KeyChar = Chr(Keys.Back) Then
             Me.ActiveControl.Text = ""
             mstrSuji = ""
         Else
@@ -773,7 +773,7 @@ Partial Public Class frmDenp02
     Private Sub frmDenp02_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Swallows the Enter character after the KeyDown handlers have acted on Return, so no text
         ' box receives it.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             e.Handled = True
         End If
     End Sub

@@ -97,7 +97,7 @@ Public Class frmExcel05
             index = Me.ActiveControl.TabIndex
         End If
 
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Select Case Me.ActiveControl.Name
                 Case "txtInput2"
                     intWork = gintDate6(txtInput2.Text)
@@ -126,7 +126,7 @@ Public Class frmExcel05
         End If
 
         If UCase(TypeName(Me.ActiveControl)) = "TEXTBOX" Then
-            If e.KeyCode = 38 Then
+            If e.KeyCode = Keys.Up Then
                 If DirectCast(sender, System.Windows.Forms.TextBox).Name = "txtInput0" Then
                     mctlInput(4).Focus()
                 Else
@@ -134,7 +134,7 @@ Public Class frmExcel05
                 End If
             End If
 
-            If e.KeyCode = 40 Then
+            If e.KeyCode = Keys.Down Then
                 If Me.ActiveControl.Name = "txtInput4" Then
                     mctlInput(0).Focus()
                 Else
@@ -142,7 +142,7 @@ Public Class frmExcel05
                 End If
             End If
 
-            If e.KeyCode = 27 Then
+            If e.KeyCode = Keys.Escape Then
                 Me.ActiveControl.Text = ""
             End If
         End If
@@ -160,20 +160,20 @@ Public Class frmExcel05
 
     Private Sub frmExcel05_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Enter を検出しないなら (Tabstop = True)
-        If e.KeyCode = 112 Then
+        If e.KeyCode = Keys.F1 Then
             btnF1.Focus()
             btnF1_Click(sender, e)
         End If
 
         If btnF3.Visible = True Then
-            If e.KeyCode = 114 Then
+            If e.KeyCode = Keys.F3 Then
                 btnF3.Focus()
                 btnF3_Click(sender, e)
             End If
         End If
 
         If btnF5.Visible = True Then
-            If e.KeyCode = 116 Then
+            If e.KeyCode = Keys.F5 Then
                 btnF5.Focus()
                 btnF5_Click(sender, e)
             End If

@@ -45,7 +45,7 @@ Public Class frmDenp02a
     '/********************************************************************************************************/
     '/*･入力フォームロード処理　（frmDenp02a_Load)　　　　　　　　　　　　　　　                           */
     '/********************************************************************************************************/
-    Private Sub frmDenp01a_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmDenp02a_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim intCnt As Integer               'ループカウンタ
 
         '入力ウィンドウ初期設定
@@ -276,7 +276,7 @@ Public Class frmDenp02a
     '/********************************************************************************************************/
     '/*･ファンクションキーでのキーダウンイベント    　　　　　　　　　　　　  　　　　　　　　　　　　　　            */
     '/********************************************************************************************************/
-    Private Sub frmDenp01a_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmDenp02a_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'ファンクションキーによる動作
         'F1キー（中止）：押下イベント発行
         If e.KeyCode = Keys.F1 Then

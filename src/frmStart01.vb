@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.IO
 
 Public Class frmStart01
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStart01_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shown first so the wait message is visible while start-up runs.
         Show()
         ' Upper bound is gcintStrucTempIndex, so the array holds one element more than that value.

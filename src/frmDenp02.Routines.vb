@@ -145,11 +145,10 @@ Partial Public Class frmDenp02
         End If
 
         If mintRow = 10 Then       '次頁表示処理へ
-            ' For example, Enter on the amount of row 10 raises mintNo to 11. mChangePage(10)
-            ' makes that 21, which is past mintMaxNo 11, so it is clamped back to 11 and the page
-            ' shows rows 11 to 20.
+            ' For example, Enter on the amount of row 10 raises mintNo to 11, so the page that holds
+            ' it, rows 11 to 20, is shown.
             mintRow = 0
-            mChangePage(10)
+            mChangePage(0)
         Else
             If mintNo <= mcintMaxNo Then
                 ' Re-enables the newly opened row, which mSetTextData drew disabled.

@@ -125,6 +125,37 @@ Public Class SlipTests
             Keys(frm, "F1"))
     End Sub
 
+    ' A payment list of 21 lines typed in; back on page 1, Enter on line 10's amount shows line 11
+    ' on page 2.
+    <Test>
+    Public Sub J07_EnterOnLineTenOfALongPaymentListGoesToLineEleven()
+        Dim menu As frmMenu01 = Start()
+        SaveTokui(Customer("0001", "東京商事"))
+        SaveKind(1, "現金")
+        Dim frm As Func(Of frmDenp02) = Function() F.frmDenp02
+        Dim box As Func(Of String, Integer, Func(Of Control)) = Function(strName, intRow) Function() frm().Controls.Find(strName & intRow, True)(0)
+        Dim steps As New List(Of Func(Of Boolean)) From {Act(Sub() menu.btnDenp02.PerformClick())}
+        For i As Integer = 0 To 20
+            steps.AddRange({Enter(box("txtDate", i Mod 10), "241110"), Enter(box("txtTokui", i Mod 10), "0001"),
+                            Enter(box("txtKubun", i Mod 10), "1"), Enter(box("txtTeki", i Mod 10), "現金"),
+                            Enter(box("txtKin", i Mod 10), CStr(101 + i))})
+        Next
+        steps.AddRange({Focused(box("txtDate", 1)),
+            Click(box("txtDate", 0)),
+            Keys(frm, "Up"),
+            WaitFor(Function() frm().txtDate0.Focused AndAlso frm().lblNo0.Text = "11"),
+            Keys(frm, "Up"),
+            WaitFor(Function() frm().txtDate0.Focused AndAlso frm().lblNo0.Text = "1"),
+            Click(box("txtKin", 9)),
+            Keys(frm, "1 2 3 4 Return"),
+            WaitFor(Function() frm().txtDate0.Focused AndAlso frm().lblNo0.Text <> "1"),
+            Act(Sub() Assert.That(frm().lblNo0.Text, [Is].EqualTo("11"))),
+            Keys(frm, "F1"),
+            WaitFor(Function() frm().btnF1.Text = "終了(F1)"),
+            Keys(frm, "F1")})
+        Run(steps.ToArray())
+    End Sub
+
     ' A payment entered and saved, then F8 to the payment list, and its amount edited there; a
     ' "/" typed in either amount is dropped.
     <Test>
